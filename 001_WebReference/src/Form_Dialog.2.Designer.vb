@@ -1,0 +1,56 @@
+Partial Class Form_Dialog
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PictureBox_파일 As System.Windows.Forms.PictureBox
+    Friend WithEvents Memo_Button As System.Windows.Forms.PictureBox
+    Friend WithEvents FontDialog As System.Windows.Forms.FontDialog
+    Friend WithEvents BackGroundPicture As System.Windows.Forms.PictureBox
+    Friend WithEvents SendButton As System.Windows.Forms.PictureBox
+    Friend WithEvents UserListMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents Timer As System.Windows.Forms.Timer
+    Friend WithEvents DialogLabel As System.Windows.Forms.Label
+    Friend WithEvents UserOtherText As System.Windows.Forms.RichTextBox
+    Friend WithEvents ImageMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ImageMenu_배경이미지없음 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_Line5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ImageMenu_찾아보기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TextBox As System.Windows.Forms.RichTextBox
+    Friend WithEvents DialogTitle As System.Windows.Forms.PictureBox
+    Friend WithEvents LowerImage As System.Windows.Forms.PictureBox
+    Friend WithEvents MainMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents MainMenu_파일 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_동작 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_설정 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_대화내용저장하기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_Line1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MainMenu_받은파일폴더열기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_지난대화보기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_Line2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MainMenu_창닫기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_초대하기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_Line3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MainMenu_쪽지보내기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_파일보내기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_내상태설정 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_내대화명설정 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_Line4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MainMenu_항상위 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_환경설정 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_온라인 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_자리비움 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_다른작업중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_통화중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_회의중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_외근중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RichTextBox As RichTextBoxEx
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents Panel_OutLine As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox_Resize As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox_Icon As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel_Main As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox_Close As System.Windows.Forms.PictureBox
+    Friend WithEvents Label_Title As System.Windows.Forms.Label
+    Friend WithEvents PictureBox_Title As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox_Min As System.Windows.Forms.PictureBox
+End Class

@@ -1,0 +1,57 @@
+Partial Class Form_Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel_OutLine As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox_Min As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox_Max As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox_Icon As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel_Main As System.Windows.Forms.Panel
+    Friend WithEvents MainMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents MainMenu_파일 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_로그아웃 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_Line1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MainMenu_쪽지보관함열기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_받은파일폴더열기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_Line2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MainMenu_숨기기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_끝내기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_친구 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_친구추가 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_친구삭제 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_Line3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MainMenu_그룹추가 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_그룹이름변경 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_그룹삭제 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_설정 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_내상태설정 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_온라인 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_자리비움 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_다른작업중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_통화중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_회의중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_외근중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_Line4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MainMenu_항상위 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_환경설정 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_도움말 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_홈페이지가기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu_Line5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MainMenu_메신저정보 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MyImage As System.Windows.Forms.PictureBox
+    Friend WithEvents MyName As System.Windows.Forms.Label
+    Friend WithEvents MemoLabel As System.Windows.Forms.Label
+    Friend WithEvents PictureBox_Close As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox_Title As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents LoginPanel As System.Windows.Forms.Panel
+    Friend WithEvents LoggingPanel As System.Windows.Forms.Panel
+    Friend WithEvents LoginButton As System.Windows.Forms.PictureBox
+    Friend WithEvents IDSaveCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents AutoLoginCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents LoginPassword As System.Windows.Forms.TextBox
+    Friend WithEvents LoginID As System.Windows.Forms.TextBox
+    Friend WithEvents TreePanel As System.Windows.Forms.Panel
+    Friend WithEvents PopupMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents PopupMenu_쪽지보내기 As System.Windows.Forms.ToolStripMenuItem
+End Class

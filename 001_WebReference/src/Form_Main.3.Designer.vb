@@ -1,0 +1,56 @@
+Partial Class Form_Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PopupMenu_대화하기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PopupMenu_파일보내기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PopupMenu_Line1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PopupMenu_친구추가 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PopupMenu_친구삭제 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PopupMenu_Line2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PopupMenu_그룹추가 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PopupMenu_그룹이름변경 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PopupMenu_그룹삭제 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PopupMenu_Line3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PopupMenu_모든사원보기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PopupMenu_접속한사원만보기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PopupMenu_Line4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PopupMenu_프로필 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PopupMenu_환경설정 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PopupMenu_그룹전체열기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PopupMenu_그룹전체닫기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents MiniPopupMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MiniPopupMenu_내상태설정 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MiniPopupMenu_온라인 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MiniPopupMenu_자리비움 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MiniPopupMenu_다른작업중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MiniPopupMenu_통화중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MiniPopupMenu_회의중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MiniPopupMenu_외근중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MiniPopupMenu_Line1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MiniPopupMenu_로그아웃 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MiniPopupMenu_끝내기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrayIcon As System.Windows.Forms.NotifyIcon
+    Friend WithEvents TrayPopupMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents TrayPopupMenu_홈페이지가기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TrayPopupMenu_내상태설정 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrayPopupMenu_온라인 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrayPopupMenu_자리비움 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrayPopupMenu_다른작업중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrayPopupMenu_통화중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrayPopupMenu_회의중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrayPopupMenu_외근중 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrayPopupMenu_환경설정 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrayPopupMenu_Line2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TrayPopupMenu_로그인 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrayPopupMenu_로그아웃 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrayPopupMenu_Line3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TrayPopupMenu_메신저열기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrayPopupMenu_끝내기 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer As System.Windows.Forms.Timer
+    Friend WithEvents StateTimer As System.Windows.Forms.Timer
+    Friend WithEvents WaitTimer As System.Windows.Forms.Timer
+    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
+End Class
