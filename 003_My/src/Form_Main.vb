@@ -15,24 +15,24 @@ Public Class Form_Main
     Private Sub Form_Downloader_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Try
             System.Threading.Thread.Sleep(1000)
-            File.Delete(Application.StartupPath & ".\Alvivio Messenger Update.Dat")
+            File.Delete(Path.Combine(Application.StartupPath, "Alvivio Messenger Update.Dat"))
 
-            If FileDownload(CommandLine, Application.StartupPath & ".\Alvivio Messenger Update.Dat") = True Then
-                File.Delete(Application.StartupPath & ".\Alvivio Messenger.exe")
-                My.Computer.FileSystem.RenameFile(Application.StartupPath & ".\Alvivio Messenger Update.Dat", "Alvivio Messenger.exe")
+            If FileDownload(CommandLine, Path.Combine(Application.StartupPath, "Alvivio Messenger Update.Dat")) = True Then
+                File.Delete(Path.Combine(Application.StartupPath, "Alvivio Messenger.exe"))
+                My.Computer.FileSystem.RenameFile(Path.Combine(Application.StartupPath, "Alvivio Messenger Update.Dat"), "Alvivio Messenger.exe")
                 DownloaderLabel1.Text = "다운로드를 완료 했습니다. 메신저를 실행합니다."
                 Application.DoEvents()
                 System.Threading.Thread.Sleep(2000)
 
-                Process.Start(Application.StartupPath & ".\Alvivio Messenger.exe")
+                Process.Start(Path.Combine(Application.StartupPath, "Alvivio Messenger.exe"))
                 Application.Exit()
             Else
                 DownloaderLabel1.Text = "다운로드를 실패 했습니다. 메신저를 실행합니다."
                 Application.DoEvents()
                 System.Threading.Thread.Sleep(2000)
 
-                If File.Exists(Application.StartupPath & ".\Alvivio Messenger.exe") = True Then
-                    Process.Start(Application.StartupPath & ".\Alvivio Messenger.exe", "NoUpdate")
+                If File.Exists(Path.Combine(Application.StartupPath, "Alvivio Messenger.exe")) = True Then
+                    Process.Start(Path.Combine(Application.StartupPath, "Alvivio Messenger.exe"), "NoUpdate")
                 End If
 
                 Application.Exit()
@@ -41,8 +41,8 @@ Public Class Form_Main
             DownloaderLabel1.Text = "다운로드를 실패 했습니다. 메신저를 실행합니다."
             Application.DoEvents()
             System.Threading.Thread.Sleep(2000)
-            If File.Exists(Application.StartupPath & ".\Alvivio Messenger.exe") = True Then
-                Process.Start(Application.StartupPath & ".\Alvivio Messenger.exe", "NoUpdate")
+            If File.Exists(Path.Combine(Application.StartupPath, "Alvivio Messenger.exe")) = True Then
+                Process.Start(Path.Combine(Application.StartupPath, "Alvivio Messenger.exe"), "NoUpdate")
             End If
             Application.Exit()
 
