@@ -5,7 +5,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 
-for project in 003_My/src/App.vbproj tests/Updater.Tests/Updater.Tests.vbproj; do
+for project in 003_My/src/App.vbproj stubs/Server/Server.vbproj tests/Updater.Tests/Updater.Tests.vbproj; do
     dotnet build "$project" -nologo -v q -clp:ErrorsOnly
 done
 
