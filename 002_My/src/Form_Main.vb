@@ -834,6 +834,10 @@ Public Class Form_Main
 
     Private Sub PictureBox_Install_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox_Install.MouseClick
 
+        ' Mono keeps the mouse captured by this button until the handler returns, so during the
+        ' install every click (the close button too) would come back here. Release it first.
+        PictureBox_Install.Capture = False
+
         If IsUninstall = UninstallStatus.normal_status Then
 
             PictureBox_Install.Image = Resource_InstallManager.메인화면_설치시작1
@@ -855,6 +859,7 @@ Public Class Form_Main
                 Label2.Text = "프로그램 설치를 종료 합니다.."
                 Dispose()
                 Close()
+                Exit Sub
 
             ElseIf My.Computer.FileSystem.DirectoryExists(txtSetupFolder.Text) = False Then
 
@@ -862,6 +867,7 @@ Public Class Form_Main
                 Label2.Text = "프로그램 설치를 종료 합니다.."
                 Dispose()
                 Close()
+                Exit Sub
             Else
 
                 InstallFolder = txtSetupFolder.Text
@@ -896,6 +902,9 @@ Public Class Form_Main
 
             Application.DoEvents()
 
+            ' 설치할 때 기록한 설치 폴더
+            InstallFolder = ReadRegKey("Software\Alvivio\ElveLia Messenger", "InstallFolder", "")
+
             ' 프로그램 실행중인지 체크
             ProcessKill()
 
@@ -922,8 +931,9 @@ Public Class Form_Main
     Private Sub ProcessKill()
 
         ' The name is compared exactly, without ".exe". Each match is killed and waited on for up
-        ' to 5 seconds, so its files can be replaced or deleted.
-        For Each objProcess As Process In Process.GetProcesses
+        ' to 5 seconds, so its files can be replaced or deleted. Only processes of that name are
+        ' listed: under Mono, reading the name of any other process that has just exited throws.
+        For Each objProcess As Process In Process.GetProcessesByName("Alvivio Messenger")
 
             If objProcess.ProcessName = "Alvivio Messenger" Then
 
@@ -947,8 +957,9 @@ Public Class Form_Main
 
         ' 설치 완료
         If IsInstalling = InstallStatus.InstallComplate Then
-            ' The program is launched only after a completed install.
-            Process.Start(InstallFolder + "\Alvivio Messenger\Alvivio Messenger.exe")
+            ' The program is launched only after a completed install. The path is joined with the
+            ' system's separator: under Mono a backslash path starts it in the wrong folder.
+            Process.Start(Path.Combine(InstallFolder, "Alvivio Messenger", "Alvivio Messenger.exe"))
         End If
 
         Me.Dispose()
