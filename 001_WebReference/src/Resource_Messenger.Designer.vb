@@ -2,6 +2,7 @@ Option Strict On
 Option Explicit On
 
 
+Namespace Global
 '''<summary>
 '''  지역화된 문자열 등을 찾기 위한 강력한 형식의 리소스 클래스입니다.
 '''</summary>
@@ -1430,3 +1431,4 @@ Public Class Resource_Messenger
         End Get
     End Property
 End Class
+End Namespace
