@@ -85,6 +85,9 @@ Public Class Class_Socket
 
         Try
 
+            ' A refused or failed connection throws here.
+            UserSocket.EndConnect(ar)
+
             'Begin Receive
             UserSocket.BeginReceive(InternalReceiveBuffer, 0, InternalReceiveBuffer.Length, SocketFlags.None, _
                                     AddressOf ReceiveComplete, Nothing)
@@ -229,6 +232,8 @@ Public Class Class_Socket
                 End If
             Loop
 
+        Catch ex As ThreadAbortException
+            ' Mono aborts background threads when the process ends; that is no error to show.
         Catch ex As Exception
             MessageBox.Show("DataReceiveThread[" & ex.ToString & "]")
         End Try

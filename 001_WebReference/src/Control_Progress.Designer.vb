@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Public Partial Class Control_Progress
     Inherits System.Windows.Forms.UserControl
 

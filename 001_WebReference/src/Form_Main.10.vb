@@ -247,7 +247,7 @@ Partial Public Class Form_Main
                                 ' Type 0 builds the sender's font from field 3: a name, a size
                                 ' read with Val, and a style cast to FontStyle. The fourth value
                                 ' goes to OutternalDisplayMessage through Val as well.
-                                Dim DialogFont As Font = New Font(UserInfoStrings(0), Val(UserInfoStrings(1)), CType(UserInfoStrings(2), FontStyle))
+                                Dim DialogFont As Font = New Font(UserInfoStrings(0), CSng(Val(UserInfoStrings(1))), CType(UserInfoStrings(2), FontStyle))
                                 DialogForm.OutternalDisplayMessage(Strings(1), Strings(4), DialogFont, Val(UserInfoStrings(3)), SystemMessageType)
                             ElseIf SystemMessageType = 1 Then
                                 Dim DialogFont As Font = New Font("굴림", 9)
@@ -305,7 +305,7 @@ Partial Public Class Form_Main
                                 End With
                                 DialogForm.Timer.Start()
                                 If SystemMessageType = 0 Then
-                                    Dim DialogFont As Font = New Font(UserInfoStrings(0), Val(UserInfoStrings(1)), CType(UserInfoStrings(2), FontStyle))
+                                    Dim DialogFont As Font = New Font(UserInfoStrings(0), CSng(Val(UserInfoStrings(1))), CType(UserInfoStrings(2), FontStyle))
                                     DialogForm.OutternalDisplayMessage(Strings(1), Strings(4), DialogFont, Val(UserInfoStrings(3)), SystemMessageType)
                                 ElseIf SystemMessageType = 1 Then
                                     Dim DialogFont As Font = New Font("굴림", 9)
@@ -543,7 +543,7 @@ Partial Public Class Form_Main
                         ' The message is displayed only after Show, and only for a newly created
                         ' window. Matched windows displayed it inside their loop.
                         If SystemMessageType = 0 Then
-                            Dim DialogFont As Font = New Font(UserInfoStrings(0), Val(UserInfoStrings(1)), CType(UserInfoStrings(2), FontStyle))
+                            Dim DialogFont As Font = New Font(UserInfoStrings(0), CSng(Val(UserInfoStrings(1))), CType(UserInfoStrings(2), FontStyle))
                             DialogForm.OutternalDisplayMessage(Strings(1), Strings(4), DialogFont, Val(UserInfoStrings(3)), SystemMessageType)
                         ElseIf SystemMessageType = 1 Then
                             Dim DialogFont As Font = New Font("굴림", 9)

@@ -3,6 +3,19 @@ Partial Public Class Form_Main
     Inherits System.Windows.Forms.Form
 
 #Region "소켓 데이터 도착시 처리부분"
+    ' Socket의 이벤트는 소켓 스레드에서 발생하므로 UI 스레드로 넘겨서 처리한다.
+    Private Sub Socket_SocketDataArrival(ByVal Data As String) Handles Socket.SocketDataArrival
+        Me.Invoke(SocketDataProcessDelegate, Data)
+    End Sub
+
+    Private Sub Socket_SocketClose(ByVal CloseCode As Integer) Handles Socket.SocketClose
+        Me.Invoke(SocketErrorProcessDelegate, CloseCode)
+    End Sub
+
+    Private Sub SendData(ByVal Data As String)
+        Socket.SendData(Data)
+    End Sub
+
     '소켓에서 전달되어온 데이터를 처리하는 부분입니다.
     Public Sub SocketDataArrivalProcess(ByVal SocketData As String)
         '수신데이터 검사
@@ -127,19 +140,19 @@ Partial Public Class Form_Main
     Private Sub Picture_LoginCancel_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Picture_LoginCancel.MouseDown
         ' The cancel button cycles through three images: the third while pressed, the second on
         ' hover, and the first at rest after leave or release.
-        Picture_LoginCancel.Image = My.Resources.Resource_Messenger.메인화면_로그인취소3
+        Picture_LoginCancel.Image = Resource_Messenger.메인화면_로그인취소3
     End Sub
 
     Private Sub Picture_LoginCancel_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Picture_LoginCancel.MouseHover
-        Picture_LoginCancel.Image = My.Resources.Resource_Messenger.메인화면_로그인취소2
+        Picture_LoginCancel.Image = Resource_Messenger.메인화면_로그인취소2
     End Sub
 
     Private Sub Picture_LoginCancel_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Picture_LoginCancel.MouseLeave
-        Picture_LoginCancel.Image = My.Resources.Resource_Messenger.메인화면_로그인취소1
+        Picture_LoginCancel.Image = Resource_Messenger.메인화면_로그인취소1
     End Sub
 
     Private Sub Picture_LoginCancel_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Picture_LoginCancel.MouseUp
-        Picture_LoginCancel.Image = My.Resources.Resource_Messenger.메인화면_로그인취소1
+        Picture_LoginCancel.Image = Resource_Messenger.메인화면_로그인취소1
         ' The flag is set before LogoutProcess runs, so it is already true for anything that reads
         ' it during the logout.
         LoginCancelFlag = True
@@ -332,7 +345,7 @@ Partial Public Class Form_Main
 
 
         '처음에는 오프라인 표시를 함.
-        TrayIcon.Icon = My.Resources.Resource_Messenger.오프라인아이콘
+        TrayIcon.Icon = Resource_Messenger.오프라인아이콘
 
         ' ReadEnvironmentInfo must run before the checkboxes below, because they are filled from
         ' EnvironmentInfo and MyInfo.

@@ -33,7 +33,7 @@ Partial Public Class Form_Main
                     ShowMessageBox(Me, "누리 메신저", "내 자신은 친구로 추가할 수 없습니다.", "", True)
                 Else
                     If ShowQuestionBox("누리 메신저", "[" & selectInfo.Position & "] " & selectInfo.LoginName & " 님을\n" & groupInfo.LoginName & " 그룹에 추가하시겠습니까?", False) = True Then
-                        Send_Code.Append("AN" & groupInfo.LoginID & ControlChars.Stx & selectInfo.EmpSeqNo & ControlChars.Stx & Mid(selectInfo.LoginID, 2))
+                        Send_Code.Append("AN" & groupInfo.LoginID & ChrW(2) & selectInfo.EmpSeqNo & ChrW(2) & Mid(selectInfo.LoginID, 2))
                         SendData(Send_Code.ToString)
                     End If
                 End If
@@ -54,7 +54,7 @@ Partial Public Class Form_Main
                         strKeep = "[" & selectInfo.Position & "] " & selectInfo.LoginName
                     End If
 
-                    Send_Code.Append("AN" & groupInfo.LoginID & ControlChars.Stx & selectInfo.EmpSeqNo & ControlChars.Stx & Mid(selectInfo.LoginID, 2) & ControlChars.Del)
+                    Send_Code.Append("AN" & groupInfo.LoginID & ChrW(2) & selectInfo.EmpSeqNo & ChrW(2) & Mid(selectInfo.LoginID, 2) & ChrW(127))
                 End If
             Next
 
@@ -65,7 +65,7 @@ Partial Public Class Form_Main
                 If ShowQuestionBox("누리 메신저", strKeep & " 님 외에 " & i - 1 & " 명을\n" & groupInfo.LoginName & " 그룹에 추가하시겠습니까?", False) = True Then
                     ' The batch always ends in Del, so Split yields a trailing empty element. The
                     ' <> "" test skips it, and each member goes out as its own SendData call.
-                    Dim Data() As String = Split(Send_Code.ToString, ControlChars.Del)
+                    Dim Data() As String = Split(Send_Code.ToString, ChrW(127))
                     Dim strMember As String
                     Dim j As Integer
                     For j = 0 To Data.Length - 1
@@ -226,8 +226,8 @@ Partial Public Class Form_Main
                 targetNode.Tag = selectInfo
 
                 '/// 서버로 변경 내용 전송
-                '// APGroupID ControlChars.Stx sourceEmpSeqNo ControlChars.Stx targetEmpSeqNo  
-                Send_Code = "AP" & Mid(targetInfo.LoginID, 2) & ControlChars.Stx & senderInfo.EmpSeqNo & ControlChars.Stx & Mid(selectInfo.LoginID, 2)
+                '// APGroupID ChrW(2) sourceEmpSeqNo ChrW(2) targetEmpSeqNo  
+                Send_Code = "AP" & Mid(targetInfo.LoginID, 2) & ChrW(2) & senderInfo.EmpSeqNo & ChrW(2) & Mid(selectInfo.LoginID, 2)
                 ' The AP message carries the source group's ID and the target group's ID, both
                 ' without their "G" prefix, with the member's EmpSeqNo between them.
                 SendData(Send_Code)
@@ -279,6 +279,15 @@ Partial Public Class Form_Main
 
     Private Sub PrivateTree_DragLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrivateTree.DragLeave
         UserSelectMoveLeave(PrivateTree)
+    End Sub
+
+    ''' <summary>
+    ''' Undoes the drop-target selection DragOver made: the dragged node is selected again.
+    ''' </summary>
+    Private Sub UserSelectMoveLeave(ByVal TreeView As ExtensionTreeview)
+        If DragTreeNode IsNot Nothing AndAlso DragTreeNode.TreeView Is TreeView Then
+            TreeView.SelectedNode = DragTreeNode
+        End If
     End Sub
 
     ''' <summary>
@@ -545,6 +554,20 @@ Partial Public Class Form_Main
     End Sub
 
     ''' <summary>
+    ''' Shows the view the label names: company → private → favourites → company. Ctrl+Tab calls
+    ''' it with Nothing for both arguments.
+    ''' </summary>
+    Private Sub Label_GroupToggle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label_GroupToggle.Click
+        If CompanyTree.Visible Then
+            Picture_Private_Click(sender, e)
+        ElseIf PrivateTree.Visible Then
+            Picture_Favorite_Click(sender, e)
+        Else
+            Picture_Company_Click(sender, e)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Selects and scrolls to the first node of the visible tree whose label contains the search
     ''' text. It always starts from the beginning, so repeating a search lands on the same node.
     ''' </summary>
@@ -646,7 +669,7 @@ Partial Public Class Form_Main
             selectInfo = CType(targetNode.Tag, UserInfoType)
 
             If Mid(selectInfo.LoginID, 1, 1) = "U" Then
-                Send_Code = "AT" & selectInfo.EmpSeqNo & ControlChars.Stx & selectInfo.OfficeCode
+                Send_Code = "AT" & selectInfo.EmpSeqNo & ChrW(2) & selectInfo.OfficeCode
                 SendData(Send_Code)
             End If
         ElseIf targetTree.SelectedNodes.Count > 1 Then

@@ -9,6 +9,32 @@ Partial Public Class Form_Main
 #Region " 로그인 처리 "
 
     ''' <summary>
+    ''' Starts a login: the ID, password and office ID boxes go into MyInfo, the logging panel is
+    ''' shown and the socket connects to MessengerServerIP:MessengerServerPortNo. The login request
+    ''' itself is sent once the connection is made (Socket_SocketConnect).
+    ''' </summary>
+    Private Sub ServerConnectProcess()
+        MyInfo.LoginID = LoginID.Text
+        MyInfo.LoginPassword = LoginPassword.Text
+        MyInfo.OfficeID = OfficeId.Text
+
+        LoggingPanel.Visible = True
+        LoginCancelFlag = False
+
+        Socket.RemoteHost = MessengerServerIP
+        Socket.RemotePort = MessengerServerPortNo
+        Socket.Connect()
+    End Sub
+
+    ''' <summary>
+    ''' Runs on the socket's thread. Sends the login request: "AB" ID ␂ MD5 of the password ␂
+    ''' office ID; the reply is handled by ResultLogin.
+    ''' </summary>
+    Private Sub Socket_SocketConnect() Handles Socket.SocketConnect
+        Socket.SendData("AB" & MyInfo.LoginID & Chr(2) & MD5Encode(MyInfo.LoginPassword) & Chr(2) & MyInfo.OfficeID)
+    End Sub
+
+    ''' <summary>
     ''' Every login step runs inside one Try with an empty Catch, so an exception at any step
     ''' silently skips all later steps. For example, a failed photo download leaves Timer unstarted,
     ''' the link items uncleared and the dialog folder unmoved. Menu, tray and label updates run
@@ -271,10 +297,10 @@ Partial Public Class Form_Main
             Next
 
             For i = 0 To 100
-                If My.Application.OpenForms.Item("Form_Popup") Is Nothing = True Then
+                If My.Application.OpenForms.Item("Form_MiniDialogBox") Is Nothing = True Then
                     Exit For
                 Else
-                    My.Application.OpenForms.Item("Form_Popup").Close()
+                    My.Application.OpenForms.Item("Form_MiniDialogBox").Close()
                 End If
             Next
 

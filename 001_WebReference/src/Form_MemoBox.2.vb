@@ -34,7 +34,7 @@ Partial Public Class Form_MemoBox
 
         ''-------------------------------------
         Label_Title.Parent = PictureBox_Title
-        PictureBox_Icon.Region = GetRegion(main_title_left, False)
+        PictureBox_Icon.Region = GetRegion(Resource_Messenger.main_title_left, False)
 
 
         Icon1.Region = GetRegion(Icon1.Image, False)

@@ -173,14 +173,18 @@ End Class
 
 #Region "칼럼정렬 클래스"
 ''' <summary>
-''' Sorts ListView items by one column, comparing it either as text or as a number, in the direction
-''' it was given.
+''' Sorts ListView items by one column, comparing it as text, as a number, as a date written
+''' yyyy년MM월dd일 HH시mm분ss초 or as a size written "#,##0.0 KB", in the direction it was given.
 ''' </summary>
 Class ListViewItemComparer
     Implements IComparer
     Public Enum ColumnType
         ColumnText = 0
         ColumnNumber = 1
+        [String] = 2
+        DateType = 3
+        DateTime = 4
+        FileSize = 5
     End Enum
     Private InSortOrder As SortOrder
     Private InColumnType As ColumnType
@@ -223,9 +227,22 @@ Class ListViewItemComparer
             Second = L2.SubItems(Me.InColumn).Text
         End If
         Select Case Me.InColumnType
-            Case ColumnType.ColumnText
+            Case ColumnType.ColumnText, ColumnType.String
                 ' Text columns use String.CompareTo, so "10" sorts before "9".
                 Return (CStr(First).CompareTo(CStr(Second)) * Factor)
+            Case ColumnType.DateType, ColumnType.DateTime
+                ' Texts that are not such dates (other columns) are compared as text.
+                Dim F, S As Date
+                If Date.TryParseExact(CStr(First), "yyyy년MM월dd일 HH시mm분ss초", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, F) AndAlso
+                   Date.TryParseExact(CStr(Second), "yyyy년MM월dd일 HH시mm분ss초", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, S) Then
+                    Return (F.CompareTo(S) * Factor)
+                End If
+                Return (CStr(First).CompareTo(CStr(Second)) * Factor)
+            Case ColumnType.FileSize
+                ' "1,234.5 KB" is read without its group commas; "없음" counts as 0.
+                Dim F As Double = Val(Replace(CStr(First), ",", ""))
+                Dim S As Double = Val(Replace(CStr(Second), ",", ""))
+                Return (F.CompareTo(S) * Factor)
             Case ColumnType.ColumnNumber
                 ' Val reads only the leading numeric part: "12abc" gives 12 and "abc" gives 0, so
                 ' "9" sorts before "10" here.

@@ -173,6 +173,63 @@ Module Module_Main
     Public DisplayFont As New Font("굴림", 9.0F)
     Public DisplayColor As Color = Color.FromArgb(0, 0, 0)
 
+    '프로그램 이름(메시지 창 제목)
+    Public Const MesProgramName As String = "메디통 메신저"
+
+    '패킷 구분자: 필드 Chr(2), 목록 Chr(3)
+    Public Const FSPLIT As String = ChrW(2)
+    Public Const vbStx As String = ChrW(2)
+    Public Const ETX As String = ChrW(3)
+    Public Const vbEtx As String = ChrW(3)
+
+    '접속 상태(LoginState 0~6)
+    Public Enum UserState
+        오프라인 = 0
+        온라인 = 1
+        자리비움 = 2
+        다른작업중 = 3
+        통화중 = 4
+        회의중 = 5
+        외근중 = 6
+    End Enum
+
+    Public Enum MessengerStatus
+        Offline = 0
+        Online = 1
+        TemporarilyAway = 2
+        DoNotDisturb = 3
+        OnPhone = 4
+        InMeeting = 5
+        OutMeeting = 6
+    End Enum
+
+    Public Enum LoginStateCode
+        LogOff = 0
+    End Enum
+
+    'InternalDisplayMessage의 SystemMessageType
+    Public Enum MessageType
+        Text = 0
+    End Enum
+
+    Public Enum InternalMessageCode
+        IMCode_SendFileOneOn1Dialog = 2
+    End Enum
+
+    'Form_MemoBox.DisplayType (TrashBox는 쪽지함 화면에 없는 값)
+    Public Enum MemoDialog
+        ReceiveBox = 1
+        SendBox = 2
+        StoreBox = 5
+        TrashBox = 6
+    End Enum
+
+    'ImageList 0: 폴더열림, 1: 폴더닫힘
+    Public Enum ImageIndication
+        unfold = 0
+        fold = 1
+    End Enum
+
 #Region "Control Move"
 
     ''' <summary>
@@ -202,7 +259,7 @@ Module Module_Main
     ''' Shows a modal Form_MessageBox over OwnerWindow and returns once it closes. CloseFlag is
     ''' passed through as AutoCloseFlag.
     ''' </summary>
-    Public Sub ShowMessageBox(ByVal OwnerWindow As System.Windows.Forms.Form, ByVal Title As String, ByVal Prompt As String, ByVal Description As String, Optional ByVal CloseFlag As Boolean = True)
+    Public Sub ShowMessageBox(ByVal OwnerWindow As System.Windows.Forms.Form, ByVal Title As String, ByVal Prompt As String, Optional ByVal Description As String = "", Optional ByVal CloseFlag As Boolean = True)
         Dim MessageBox As New Form_MessageBox
         With MessageBox
             .AutoCloseFlag = CloseFlag
@@ -328,6 +385,7 @@ Module Module_Main
 
             .TitleLabel.Text = Title
             .PromptLabel.Text = Replace(Prompt, "\n", vbNewLine)
+            .DestinationUrl = DestinationUrl
             .ExtraFlag = ExtraFlag
             .ExtraData = ExtraData
             .AutoShow = AutoShow
@@ -788,6 +846,61 @@ Module Module_Main
         Catch
         End Try
     End Sub
+
+#End Region
+
+#Region "Registry"
+
+    ''' <summary>
+    ''' Reads a value under HKCU\KeyString. A missing value is written with DefaultValue and
+    ''' DefaultValue is returned, as it is on any error.
+    ''' </summary>
+    Public Function ReadRegKey(ByVal KeyString As String, ByVal KeyName As String, ByVal DefaultValue As Object) As Object
+        Try
+            ReadRegKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyString).GetValue(KeyName)
+            If ReadRegKey Is Nothing Then
+                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyString).SetValue(KeyName, DefaultValue)
+                ReadRegKey = DefaultValue
+            End If
+            Microsoft.Win32.Registry.CurrentUser.Close()
+        Catch ex As Exception
+            ReadRegKey = DefaultValue
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Writes a value under HKCU\KeyString; keys under the Run key are written to HKLM as well.
+    ''' </summary>
+    Public Function WriteRegKey(ByVal KeyString As String, ByVal KeyName As String, ByVal KeyValue As Object) As Boolean
+        Try
+            If KeyString.IndexOf("Software\Microsoft\Windows\CurrentVersion\Run") = 0 Then
+                Microsoft.Win32.Registry.LocalMachine.CreateSubKey(KeyString).SetValue(KeyName, KeyValue)
+                Microsoft.Win32.Registry.LocalMachine.Close()
+            End If
+            Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyString).SetValue(KeyName, KeyValue)
+            Microsoft.Win32.Registry.CurrentUser.Close()
+            WriteRegKey = True
+        Catch ex As Exception
+            WriteRegKey = False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Deletes a value under HKCU\KeyString (and under HKLM for the Run key); False when it fails.
+    ''' </summary>
+    Public Function DeleteRegKey(ByVal KeyString As String, ByVal KeyName As String) As Boolean
+        Try
+            If KeyString.IndexOf("Software\Microsoft\Windows\CurrentVersion\Run") = 0 Then
+                Microsoft.Win32.Registry.LocalMachine.CreateSubKey(KeyString).DeleteValue(KeyName)
+                Microsoft.Win32.Registry.LocalMachine.Close()
+            End If
+            Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KeyString, True).DeleteValue(KeyName)
+            Microsoft.Win32.Registry.CurrentUser.Close()
+            DeleteRegKey = True
+        Catch ex As Exception
+            DeleteRegKey = False
+        End Try
+    End Function
 
 #End Region
 

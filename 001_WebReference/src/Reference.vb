@@ -708,3 +708,35 @@ Public Class GetImageURLCompletedEventArgs
         End Get
     End Property
 End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+Public Delegate Sub GetConnectServerIpCompletedEventHandler(ByVal sender As Object, ByVal e As GetConnectServerIpCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+Public Delegate Sub GetConnectServerPortCompletedEventHandler(ByVal sender As Object, ByVal e As GetConnectServerPortCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+Public Delegate Sub InsertWebServiceInfoCompletedEventHandler(ByVal sender As Object, ByVal e As InsertWebServiceInfoCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+Public Delegate Sub deleteWebserviceInfoCompletedEventHandler(ByVal sender As Object, ByVal e As deleteWebserviceInfoCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+Public Delegate Sub updateWebServiceInfoCompletedEventHandler(ByVal sender As Object, ByVal e As updateWebServiceInfoCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+Public Delegate Sub selectWebServiceInfoCompletedEventHandler(ByVal sender As Object, ByVal e As selectWebServiceInfoCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+Public Delegate Sub sendMessageCompletedEventHandler(ByVal sender As Object, ByVal e As sendMessageCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+Public Delegate Sub GetImageURLCompletedEventHandler(ByVal sender As Object, ByVal e As GetImageURLCompletedEventArgs)

@@ -11,7 +11,7 @@ Public Class InstallerTests
 
     Private ReadOnly Home As String = Path.Combine(Path.GetTempPath(), "installer-" & Guid.NewGuid.ToString("N"))
     Private ReadOnly Target As String = Path.Combine(Home, "target")
-    Private ReadOnly Windows As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "windows"))
+    Private ReadOnly Windows As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(InstallerTests).Assembly.Location), "..", "..", "..", "..", "stubs", "windows"))
 
     Public Sub New()
         For Each Folder As String In {Target, Path.Combine(Home, "Desktop"), Path.Combine(Home, "tmp")}
@@ -26,7 +26,7 @@ Public Class InstallerTests
     Private Function Run(ByVal Job As String, ByVal Folder As String, Optional ByVal Argument As String = "",
                          Optional ByVal SystemRoot As String = Nothing, Optional ByVal Seed As String = "") As Dictionary(Of String, String)
         Dim Report As String = Path.Combine(Home, Job & ".txt")
-        Dim Info As New ProcessStartInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Installer.Tests.exe"),
+        Dim Info As New ProcessStartInfo(Path.Combine(Path.GetDirectoryName(GetType(InstallerTests).Assembly.Location), "Installer.Tests.exe"),
                                          String.Format("{0} ""{1}"" ""{2}"" {3}", Job, Report, Folder, Argument))
         Info.UseShellExecute = False
         Info.EnvironmentVariables("HOME") = Home

@@ -27,7 +27,7 @@ Public Class UpdaterTests
     ''' <summary>Lays out the folder with an old messenger that ends in "OLD" and runs the updater.</summary>
     Private Function RunUpdater(ByVal ParamArray Args As String()) As Integer
         Directory.CreateDirectory(Folder)
-        Dim Here As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim Here As String = Path.GetDirectoryName(GetType(UpdaterTests).Assembly.Location)
         For Each Name As String In Directory.GetFiles(Here, "Alvivio Messenger Update.exe*").Concat(Directory.GetFiles(Here, "System.*.dll"))
             File.Copy(Name, Path.Combine(Folder, Path.GetFileName(Name)))
         Next

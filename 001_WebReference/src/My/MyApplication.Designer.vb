@@ -16,7 +16,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.Form_Main
+            Me.MainForm = Global.WebReference.Form_Main
         End Sub
     End Class
 End Namespace

@@ -1,0 +1,185 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Text
+Imports System.Threading
+Imports Xunit
+
+''' <summary>
+''' The messenger's windows all live on one UI thread, as in the program: tests run their steps on
+''' it with Run and wait for what the program does with WaitFor, while that thread keeps pumping.
+''' </summary>
+Public Module UI
+    Private Marshal As Control
+
+    Private Sub Start()
+        Dim Ready As New ManualResetEvent(False)
+        Dim Loop_ As New Thread(Sub()
+                                    Marshal = New Control
+                                    Marshal.CreateControl()
+                                    Dim Handle As IntPtr = Marshal.Handle
+                                    Ready.Set()
+                                    Application.Run()
+                                End Sub)
+        Loop_.IsBackground = True
+        Loop_.SetApartmentState(ApartmentState.STA)
+        Loop_.Start()
+        Ready.WaitOne()
+    End Sub
+
+    Public Function Run(Of T)(ByVal Work As Func(Of T)) As T
+        If Marshal Is Nothing Then Start()
+        Return CType(Marshal.Invoke(Work), T)
+    End Function
+
+    Public Sub Run(ByVal Work As Action)
+        Run(Function()
+                Work()
+                Return True
+            End Function)
+    End Sub
+
+    ''' <summary>Waits until the condition, checked on the UI thread, holds.</summary>
+    Public Sub WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal What As String = "condition", Optional ByVal Seconds As Integer = 20)
+        Dim Limit As Date = Now.AddSeconds(Seconds)
+        While Not Run(Condition)
+            If Now > Limit Then Throw New TimeoutException("timed out waiting for " & What)
+            Thread.Sleep(50)
+        End While
+    End Sub
+
+    ''' <summary>Calls a form's own (private) handler or method by name, as its event would.</summary>
+    Public Function Raise(ByVal Target As Object, ByVal Name As String, ParamArray Args() As Object) As Object
+        Return Run(Function() Target.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(Target, Args))
+    End Function
+
+    ''' <summary>The open form of that name (a message box, a chat, …), or Nothing.</summary>
+    Public Function OpenForm(ByVal Name As String) As Form
+        Return Run(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = Name AndAlso f.Visible))
+    End Function
+End Module
+
+''' <summary>
+''' The server stand-in, started once for all messenger tests on a free TCP port and the web
+''' service's port of the messenger's setting; the messenger finds it through its registry settings.
+''' </summary>
+Public Class ServerFixture
+    Implements IDisposable
+
+    Public ReadOnly Port As Integer
+    Private ReadOnly Server As Process
+    Private ReadOnly Output As New StringBuilder
+
+    Public Sub New()
+        Dim Probe As New TcpListener(IPAddress.Loopback, 0)
+        Probe.Start()
+        Port = CType(Probe.LocalEndpoint, IPEndPoint).Port
+        Probe.Stop()
+        Dim Info As New ProcessStartInfo(Path.Combine(Path.GetDirectoryName(GetType(ServerFixture).Assembly.Location), "MessengerServer.exe"), Port & " 38080")
+        Info.UseShellExecute = False
+        Info.RedirectStandardOutput = True
+        Server = Process.Start(Info)
+        AddHandler Server.OutputDataReceived, Sub(s, e)
+                                                  SyncLock Output
+                                                      Output.AppendLine(e.Data)
+                                                  End SyncLock
+                                              End Sub
+        Server.BeginOutputReadLine()
+        For i As Integer = 1 To 100
+            Try
+                Using Client As New TcpClient("127.0.0.1", Port)
+                End Using
+                Exit For
+            Catch
+                Thread.Sleep(100)
+            End Try
+        Next
+        WebReference.WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerServerIP", "127.0.0.1")
+        WebReference.WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerServerPortNo", Port)
+    End Sub
+
+    ''' <summary>What the server logged so far (one line per request and reply).</summary>
+    Public Function Log() As String
+        SyncLock Output
+            Return Output.ToString
+        End SyncLock
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Not Server.HasExited Then Server.Kill()
+    End Sub
+End Class
+
+<CollectionDefinition("Messenger")>
+Public Class MessengerCollection
+    Implements ICollectionFixture(Of ServerFixture)
+End Class
+
+''' <summary>
+''' A colleague's client speaking the wire protocol (Class_Socket's framing), for what another user
+''' must see or send.
+''' </summary>
+Public Class Peer
+    Implements IDisposable
+
+    Private ReadOnly Client As TcpClient
+    Private ReadOnly Received As New List(Of String)
+    Private Pending As New List(Of Byte)
+
+    Public Sub New(ByVal Port As Integer, ByVal ID As String, ByVal Password As String)
+        Client = New TcpClient("127.0.0.1", Port)
+        Dim Reader As New Thread(AddressOf Read)
+        Reader.IsBackground = True
+        Reader.Start()
+        Send("AB" & ID & Chr(2) & WebReference.MD5Encode(Password) & Chr(2) & "ALV01")
+        Expect("AB")
+    End Sub
+
+    Private Sub Read()
+        Dim Buffer(65535) As Byte
+        Try
+            Do
+                Dim Count As Integer = Client.GetStream.Read(Buffer, 0, Buffer.Length)
+                If Count = 0 Then Exit Do
+                For i As Integer = 0 To Count - 1
+                    If Buffer(i) = &H7F Then
+                        SyncLock Received
+                            Received.Add(Encoding.UTF8.GetString(Pending.ToArray))
+                        End SyncLock
+                        Pending.Clear()
+                    Else
+                        Pending.Add(Buffer(i))
+                    End If
+                Next
+            Loop
+        Catch
+        End Try
+    End Sub
+
+    Public Sub Send(ByVal Payload As String)
+        Dim Frame As Byte() = Encoding.UTF8.GetBytes("MC" & Payload).Concat({CByte(&H7F)}).ToArray
+        Client.GetStream.Write(Frame, 0, Frame.Length)
+    End Sub
+
+    ''' <summary>Waits for the next reply or push with that code and returns it from its result character on.</summary>
+    Public Function Expect(ByVal Code As String, Optional ByVal Seconds As Integer = 20) As String
+        Dim Limit As Date = Now.AddSeconds(Seconds)
+        Do
+            SyncLock Received
+                Dim Index As Integer = Received.FindIndex(Function(m) m.StartsWith("MS" & Code))
+                If Index >= 0 Then
+                    Dim Message As String = Received(Index)
+                    Received.RemoveRange(0, Index + 1)
+                    Return Message.Substring(4)
+                End If
+            End SyncLock
+            If Now > Limit Then Throw New TimeoutException("no MS" & Code)
+            Thread.Sleep(50)
+        Loop
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Client.Close()
+    End Sub
+End Class
