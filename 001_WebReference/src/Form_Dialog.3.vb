@@ -486,7 +486,7 @@ Partial Public Class Form_Dialog
 
                             RichTextBox.SelectionIndent = 19
                             InputImage(Resource_Messenger.대화창_첨부파일)
-                            RichTextBox.AppendText(" " + Mid(.FileName, InStrRev(.FileName, "\") + 1) +
+                            RichTextBox.AppendText(" " + IO.Path.GetFileName(.FileName) +
                                                    " (" + Format(.FileSize / 1024#, "#,##0.0") + "KB)" + vbNewLine)
                             ' EventIndex records where the waiting text begins, as a character
                             ' offset into RichTextBox.
@@ -541,7 +541,7 @@ Partial Public Class Form_Dialog
 
                             ' Each queued file adds its short name, size and handle to the packet,
                             ' each followed by Chr(3).
-                            Buffer = Buffer & Mid(.FileName, InStrRev(.FileName, "\") + 1) & Chr(3) &
+                            Buffer = Buffer & IO.Path.GetFileName(.FileName) & Chr(3) &
                                      .FileSize & Chr(3) & .FileHandle & Chr(3)
 
                             FileSendCheck = True
@@ -559,7 +559,7 @@ Partial Public Class Form_Dialog
 
                     RichTextBox.SelectionIndent = 19
                     InputImage(Resource_Messenger.대화창_첨부파일)
-                    RichTextBox.AppendText(" " + Mid(SendFile, InStrRev(SendFile, "\") + 1) +
+                    RichTextBox.AppendText(" " + IO.Path.GetFileName(SendFile) +
                                            " (" + Format(FileSize / 1024#, "#,##0.0") + "KB)" + vbNewLine)
                     RichTextBox.AppendText("전송 버퍼 초과로 파일 전송을 할 수 없습니다." + vbNewLine)
                 Else
