@@ -44,10 +44,10 @@ Partial Public Class Form_Dialog
             ' and rebuilt with Color.FromArgb.
             EnvironmentInfo.FontColor = DisplayColor.ToArgb()
             '레지스트리에 글꼴 정보를 저장한다.
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "FontInfo", EnvironmentInfo.FontInfo)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "FontInfo", EnvironmentInfo.FontInfo)
             ' Both values go under the same registry key and into EnvironmentInfo, so the saved
             ' settings match what the current session shows.
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "FontColor", EnvironmentInfo.FontColor)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "FontColor", EnvironmentInfo.FontColor)
 
         End If
     End Sub

@@ -129,22 +129,16 @@ Partial Public Class Form_Main
     End Sub
 
     ''' <summary>
-    ''' Reply to "AA": field 0 is the number of unread memos, shown beside the memo icon.
+    ''' Reply to "AA": field 0 is the number of unread memos, shown beside the memo icon. Only the
+    ''' PR reply counts server errors (ErrorCount); a bad AA reply leaves the label as it was.
     ''' </summary>
     Private Sub ResultRefresh(ByVal ResultCode As String, ByVal Data As String)
         Dim Datas() As String = Split(Data, Chr(2))
-        Dim CountValue As Integer
-        Try
-            CountValue = CInt(Datas(0))
-            ErrorCount = 0
-        Catch ex As Exception
-            CheckErrorCount()
-        End Try
 
         Try
             Select Case ResultCode
                 Case "1" '안 읽은 쪽지 수
-                    MemoLabel.Text = "(" & Format(CountValue, "#,##0") & ")"
+                    MemoLabel.Text = "(" & Format(CInt(Datas(0)), "#,##0") & ")"
             End Select
         Catch ex As Exception
 

@@ -367,7 +367,7 @@ Partial Public Class Form_Main
     ''' TreeViewUserType in the registry.
     ''' </summary>
     Private Sub PopupMenu_모든사원보기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PopupMenu_모든사원보기.Click
-        WriteRegKey("Software\Alvivio\BizWiz Messenger", "TreeViewUserType", True)
+        WriteRegKey("Software\Alvivio\ElveLia Messenger", "TreeViewUserType", True)
 
         ' When this item is already checked, only the other option is unchecked and nothing is
         ' sent. The "AG" request goes out only when the view actually changes.
@@ -389,7 +389,7 @@ Partial Public Class Form_Main
     ''' only when switching from the other mode.
     ''' </summary>
     Private Sub PopupMenu_접속한사원만보기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PopupMenu_접속한사원만보기.Click
-        WriteRegKey("Software\Alvivio\BizWiz Messenger", "TreeViewUserType", False)
+        WriteRegKey("Software\Alvivio\ElveLia Messenger", "TreeViewUserType", False)
 
         If PopupMenu_접속한사원만보기.Checked = True Then
             PopupMenu_모든사원보기.Checked = False
