@@ -422,7 +422,7 @@ Partial Public Class Form_Main
 #End Region
 
 #Region "쪽지보관함"
-    Private Sub MainMenu_쪽지보관함열기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainMenu_쪽지보관함열기.Click
+    Private Sub MainMenu_쪽지보관함열기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainMenu_쪽지보관함열기.Click, Picture_Memo.Click, MemoLabel.Click
         If Not Form_MemoBox.Visible Then
             ' A newly opened memo box starts at index 0. One that is already open keeps its index
             ' and is only restored from minimised and brought forward.
@@ -473,15 +473,15 @@ Partial Public Class Form_Main
 
 #Region "HOMEPAGE"
     Private Sub TrayPopupMenu_홈페이지가기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrayPopupMenu_홈페이지가기.Click
-        ' Process.Start with a web address opens it in the default browser.
-        System.Diagnostics.Process.Start(CompanyWebSite)
+        ' ShellOpen opens the web address in the default browser.
+        ShellOpen(CompanyWebSite)
     End Sub
 #End Region
 
 #Region "그룹웨어"
     Private Sub TrayPopupMenu_그룹웨어가기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrayPopupMenu_그룹웨어가기.Click
         Try
-            System.Diagnostics.Process.Start(GroupWareWebSite)
+            ShellOpen(GroupWareWebSite)
         Catch
         End Try
     End Sub
@@ -511,7 +511,7 @@ Partial Public Class Form_Main
 #End Region
 
 #Region "메신저열기"
-    Private Sub TrayPopupMenu_메신저열기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrayPopupMenu_메신저열기.Click
+    Private Sub TrayPopupMenu_메신저열기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrayPopupMenu_메신저열기.Click, TrayPopupMenu_로그인.Click
         ' Restores the window from the tray, brings it forward and puts the cursor in the ID box.
         WindowState = FormWindowState.Normal
         Me.Show()

@@ -624,7 +624,7 @@ Partial Public Class Form_Main
     ''' </summary>
     Private Sub MainMenu_홈페이지가기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainMenu_홈페이지가기.Click
         Try
-            System.Diagnostics.Process.Start(CompanyWebSite)
+            ShellOpen(CompanyWebSite)
         Catch
             Exit Try
         End Try
@@ -632,7 +632,7 @@ Partial Public Class Form_Main
 
     Private Sub MainMenu_그룹웨어가기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainMenu_그룹웨어가기.Click
         Try
-            System.Diagnostics.Process.Start(GroupWareWebSite)
+            ShellOpen(GroupWareWebSite)
         Catch
             Exit Try
         End Try

@@ -159,9 +159,9 @@ Public Class Form_Setting
 
             WriteRegKey("Software\Alvivio\BizWiz Messenger", "AutoStart", EnvironmentInfo.AutoStart)
             If EnvironmentInfo.AutoStart = True Then
-                WriteRegKey("Software\\Microsoft\\Windows\\CurrentVersion\\Run", "BizWiz Messenger", System.Diagnostics.Process.GetCurrentProcess.MainModule.FileName)
+                WriteRegKey("Software\Microsoft\Windows\CurrentVersion\Run", "Messenger", System.Diagnostics.Process.GetCurrentProcess.MainModule.FileName)
             Else
-                DeleteRegKey("Software\\Microsoft\\Windows\\CurrentVersion\\Run", "BizWiz Messenger")
+                DeleteRegKey("Software\Microsoft\Windows\CurrentVersion\Run", "Messenger")
             End If
             WriteRegKey("Software\Alvivio\BizWiz Messenger", "AutoLogin", EnvironmentInfo.AutoLogin)
             WriteRegKey("Software\Alvivio\BizWiz Messenger", "AutoOrgnExpandAll", EnvironmentInfo.AutoOrgnExpandAll)

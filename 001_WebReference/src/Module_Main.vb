@@ -556,6 +556,23 @@ Module Module_Main
 
 #End Region
 
+#Region "Shell Open"
+
+    ''' <summary>
+    ''' Opens an address with the program the desktop gives it, as Process.Start does on Windows.
+    ''' Mono's Process.Start only looks for a program of that name on the PATH and never reaches
+    ''' the desktop's opener, so there the address is handed to xdg-open.
+    ''' </summary>
+    Public Sub ShellOpen(ByVal Target As String)
+        Try
+            System.Diagnostics.Process.Start(Target)
+        Catch ex As System.ComponentModel.Win32Exception When Environment.OSVersion.Platform = PlatformID.Unix
+            System.Diagnostics.Process.Start("xdg-open", """" & Target & """")
+        End Try
+    End Sub
+
+#End Region
+
 #Region "Get Region"
 
     ''' <summary>
