@@ -107,8 +107,6 @@ Public Class ServerFixture
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' The messenger's socket is closed first, so the server's end raises no lost-connection box.
-        Run(Sub() If WebReference.MyInfo.LoginFlag Then WebReference.My.MyProject.Forms.Form_Main.Socket.Close())
         If Not Server.HasExited Then Server.Kill()
     End Sub
 End Class
