@@ -11,7 +11,18 @@ done
 
 xunit="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 status=0
-HOME="$(mktemp -d)" xvfb-run -a -s "-screen 0 1280x1024x24" mono "$xunit" tests/*/bin/Debug/*.Tests.exe tests/*/bin/Debug/*.Tests.dll -noshadow -appdomains denied | tee test.log || status=$?
+: > test.log
+run() {
+    HOME="$(mktemp -d)" xvfb-run -a -s "-screen 0 1280x1024x24" mono "$xunit" "$@" -noshadow -appdomains denied > run.log 2>&1 || status=1
+    cat run.log | tee -a test.log
+    grep -qE 'Total: +[0-9]+, Errors' run.log || { echo "no results from: $*" | tee -a test.log; status=1; }
+}
+run tests/Updater.Tests/bin/Debug/Updater.Tests.exe tests/Installer.Tests/bin/Debug/Installer.Tests.exe
+# The messenger is one program per process (one Form_Main, one server stand-in): one test class per run.
+for class in $(grep -h -A1 '^<Collection("Messenger")>' tests/Messenger.Tests/*.vb | sed -n 's/^Public Class //p'); do
+    run tests/Messenger.Tests/bin/Debug/Messenger.Tests.dll -class "Messenger.Tests.$class"
+done
+rm -f run.log
 awk '/Total: +[0-9]+, Errors/ { gsub(",", ""); t += $3; e += $5; f += $7; s += $9 }
      END { printf "tests: %d passed, %d failed, %d skipped\n", t - e - f - s, e + f, s }' test.log
 exit $status

@@ -150,10 +150,10 @@ Partial Public Class Form_Dialog
 
         ' These bounds are read back and clamped to the screen by MessengerDialog_Load on the next
         ' open.
-        WriteRegKey("Software\Alvivio\BizWiz Messenger", "MessengerDialogLeft", Me.Left)
-        WriteRegKey("Software\Alvivio\BizWiz Messenger", "MessengerDialogTop", Me.Top)
-        WriteRegKey("Software\Alvivio\BizWiz Messenger", "MessengerDialogWidth", Me.Width)
-        WriteRegKey("Software\Alvivio\BizWiz Messenger", "MessengerDialogHeight", Me.Height)
+        WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerDialogLeft", Me.Left)
+        WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerDialogTop", Me.Top)
+        WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerDialogWidth", Me.Width)
+        WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerDialogHeight", Me.Height)
 
         Call ReduceMemory()
         ' The form disposes itself here, so a closed dialog instance cannot be shown again.
@@ -191,10 +191,10 @@ Partial Public Class Form_Dialog
         WorkingArea = Screen.PrimaryScreen.WorkingArea
         ' When no values are stored, the window is centred on the primary screen's working area
         ' using its current size.
-        Me.Left = CInt(ReadRegKey("Software\Alvivio\BizWiz Messenger", "MessengerDialogLeft", WorkingArea.Width \ 2 - Me.Width \ 2))
-        Me.Top = CInt(ReadRegKey("Software\Alvivio\BizWiz Messenger", "MessengerDialogTop", WorkingArea.Height \ 2 - Me.Height \ 2))
-        Me.Width = CInt(ReadRegKey("Software\Alvivio\BizWiz Messenger", "MessengerDialogWidth", Me.Width))
-        Me.Height = CInt(ReadRegKey("Software\Alvivio\BizWiz Messenger", "MessengerDialogHeight", Me.Height))
+        Me.Left = CInt(ReadRegKey("Software\Alvivio\ElveLia Messenger", "MessengerDialogLeft", WorkingArea.Width \ 2 - Me.Width \ 2))
+        Me.Top = CInt(ReadRegKey("Software\Alvivio\ElveLia Messenger", "MessengerDialogTop", WorkingArea.Height \ 2 - Me.Height \ 2))
+        Me.Width = CInt(ReadRegKey("Software\Alvivio\ElveLia Messenger", "MessengerDialogWidth", Me.Width))
+        Me.Height = CInt(ReadRegKey("Software\Alvivio\ElveLia Messenger", "MessengerDialogHeight", Me.Height))
 
         ' Keeps the restored window on screen, e.g. a working area 1920 wide with Left 1800 and
         ' Width 400 moves Left to 1520. Width and height are then capped at the working area size.
@@ -232,7 +232,7 @@ Partial Public Class Form_Dialog
         DisplayOpacityBar(1)
 
         ' An empty stored path leaves the dialog without a background picture.
-        EnvironmentInfo.DialogBoxImage = CStr(ReadRegKey("Software\Alvivio\BizWiz Messenger", "DialogBoxImage", ""))
+        EnvironmentInfo.DialogBoxImage = CStr(ReadRegKey("Software\Alvivio\ElveLia Messenger", "DialogBoxImage", ""))
         If EnvironmentInfo.DialogBoxImage.Length > 0 Then
             BackGroundPicture.Image = Image.FromFile(EnvironmentInfo.DialogBoxImage)
         Else
@@ -245,15 +245,15 @@ Partial Public Class Form_Dialog
         ' FontInfo is stored as name, size and FontStyle value separated by Chr(3), e.g. "Arial"
         ' Chr(3) "10" Chr(3) "1" gives Arial 10 pt Bold; with no stored value DisplayFont is left
         ' as it was.
-        If ReadRegKey("Software\Alvivio\BizWiz Messenger", "FontInfo", "") <> "" Then
-            FontInfo = Split(ReadRegKey("Software\Alvivio\BizWiz Messenger", "FontInfo", Nothing), Chr(3))
+        If ReadRegKey("Software\Alvivio\ElveLia Messenger", "FontInfo", "") <> "" Then
+            FontInfo = Split(ReadRegKey("Software\Alvivio\ElveLia Messenger", "FontInfo", Nothing), Chr(3))
             DisplayFont = New Font(FontInfo(0), CSng(FontInfo(1)), CType(CInt(FontInfo(2)), FontStyle))
         End If
 
         '기본 글꼴 선택 값을 저장한다.
         FontDialog.Font = DisplayFont
         ' The font colour is stored as a single ARGB integer, which FontDialog also starts from.
-        DisplayColor = Color.FromArgb(CInt(ReadRegKey("Software\Alvivio\BizWiz Messenger", "FontColor", 0)))
+        DisplayColor = Color.FromArgb(CInt(ReadRegKey("Software\Alvivio\ElveLia Messenger", "FontColor", 0)))
         FontDialog.Color = DisplayColor
 
         RichTextBox.ImeMode = ImeMode.Alpha
@@ -486,7 +486,7 @@ Partial Public Class Form_Dialog
 
                             RichTextBox.SelectionIndent = 19
                             InputImage(Resource_Messenger.대화창_첨부파일)
-                            RichTextBox.AppendText(" " + Mid(.FileName, InStrRev(.FileName, "\") + 1) +
+                            RichTextBox.AppendText(" " + IO.Path.GetFileName(.FileName) +
                                                    " (" + Format(.FileSize / 1024#, "#,##0.0") + "KB)" + vbNewLine)
                             ' EventIndex records where the waiting text begins, as a character
                             ' offset into RichTextBox.
@@ -541,7 +541,7 @@ Partial Public Class Form_Dialog
 
                             ' Each queued file adds its short name, size and handle to the packet,
                             ' each followed by Chr(3).
-                            Buffer = Buffer & Mid(.FileName, InStrRev(.FileName, "\") + 1) & Chr(3) &
+                            Buffer = Buffer & IO.Path.GetFileName(.FileName) & Chr(3) &
                                      .FileSize & Chr(3) & .FileHandle & Chr(3)
 
                             FileSendCheck = True
@@ -559,7 +559,7 @@ Partial Public Class Form_Dialog
 
                     RichTextBox.SelectionIndent = 19
                     InputImage(Resource_Messenger.대화창_첨부파일)
-                    RichTextBox.AppendText(" " + Mid(SendFile, InStrRev(SendFile, "\") + 1) +
+                    RichTextBox.AppendText(" " + IO.Path.GetFileName(SendFile) +
                                            " (" + Format(FileSize / 1024#, "#,##0.0") + "KB)" + vbNewLine)
                     RichTextBox.AppendText("전송 버퍼 초과로 파일 전송을 할 수 없습니다." + vbNewLine)
                 Else

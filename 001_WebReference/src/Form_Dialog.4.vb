@@ -552,7 +552,7 @@ Partial Public Class Form_Dialog
         BackGroundPicture.Refresh()
         RichTextBox.Refresh()
 
-        WriteRegKey("Software\Alvivio\BizWiz Messenger", "DialogBoxImage", "")
+        WriteRegKey("Software\Alvivio\ElveLia Messenger", "DialogBoxImage", "")
     End Sub
 
     Private Sub ImageMenu_찾아보기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageMenu_찾아보기.Click
@@ -565,7 +565,7 @@ Partial Public Class Form_Dialog
         If OpenFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             Try
                 BackGroundPicture.Image = Image.FromFile(OpenFileDialog.FileName)
-                WriteRegKey("Software\Alvivio\BizWiz Messenger", "DialogBoxImage", OpenFileDialog.FileName)
+                WriteRegKey("Software\Alvivio\ElveLia Messenger", "DialogBoxImage", OpenFileDialog.FileName)
             Catch
             Finally
                 BackGroundPicture.Refresh()

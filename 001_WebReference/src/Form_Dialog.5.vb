@@ -107,7 +107,7 @@ Partial Public Class Form_Dialog
                 RichTextBox.Refresh()
                 TextBox.Focus()
 
-                FileName = Module_Main.EnvironmentInfo.FileReceivePath & ".\" & IO.Path.GetFileName(FileGetInfoList(Mid(LinkTextList(1), 2)).FileName)
+                FileName = Module_Main.EnvironmentInfo.FileReceivePath & "\" & IO.Path.GetFileName(FileGetInfoList(Mid(LinkTextList(1), 2)).FileName)
                 If My.Computer.FileSystem.FileExists(FileName) = True Then
                     If InStrRev(FileGetInfoList(Mid(LinkTextList(1), 2)).FileName, ".") > 0 Then
                         FileName = Mid(FileName, 1, InStrRev(FileName, ".") - 1) & " (" & Format(Now, "yyyyMMddHHmmss") & ")" & Mid(FileName, InStrRev(FileName, "."))

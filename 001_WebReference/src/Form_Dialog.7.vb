@@ -44,10 +44,10 @@ Partial Public Class Form_Dialog
             ' and rebuilt with Color.FromArgb.
             EnvironmentInfo.FontColor = DisplayColor.ToArgb()
             '레지스트리에 글꼴 정보를 저장한다.
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "FontInfo", EnvironmentInfo.FontInfo)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "FontInfo", EnvironmentInfo.FontInfo)
             ' Both values go under the same registry key and into EnvironmentInfo, so the saved
             ' settings match what the current session shows.
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "FontColor", EnvironmentInfo.FontColor)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "FontColor", EnvironmentInfo.FontColor)
 
         End If
     End Sub
@@ -581,7 +581,7 @@ Partial Public Class Form_Dialog
         Try
             ' Opens the address in CompanyWebSite through the shell's default handler. Any failure
             ' to start it is ignored.
-            System.Diagnostics.Process.Start(CompanyWebSite)
+            ShellOpen(CompanyWebSite)
         Catch
         End Try
     End Sub
@@ -589,7 +589,7 @@ Partial Public Class Form_Dialog
     Private Sub MainMenu_그룹웨어가기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainMenu_그룹웨어가기.Click
         Try
             ' Opens the address in GroupWareWebSite the same way, also ignoring failures.
-            System.Diagnostics.Process.Start(GroupWareWebSite)
+            ShellOpen(GroupWareWebSite)
         Catch
         End Try
     End Sub

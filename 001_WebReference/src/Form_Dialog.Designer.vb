@@ -184,6 +184,7 @@ Partial Class Form_Dialog
         Me.TextBox.BackColor = System.Drawing.Color.White
         Me.TextBox.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TextBox.ContextMenuStrip = Me.MiniPopupMenu
+        Me.TextBox.AllowDrop = True
         Me.TextBox.EnableAutoDragDrop = True
         Me.TextBox.Font = New System.Drawing.Font("굴림", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.TextBox.ForeColor = System.Drawing.Color.Black

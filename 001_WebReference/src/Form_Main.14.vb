@@ -129,22 +129,16 @@ Partial Public Class Form_Main
     End Sub
 
     ''' <summary>
-    ''' Reply to "AA": field 0 is the number of unread memos, shown beside the memo icon.
+    ''' Reply to "AA": field 0 is the number of unread memos, shown beside the memo icon. Only the
+    ''' PR reply counts server errors (ErrorCount); a bad AA reply leaves the label as it was.
     ''' </summary>
     Private Sub ResultRefresh(ByVal ResultCode As String, ByVal Data As String)
         Dim Datas() As String = Split(Data, Chr(2))
-        Dim CountValue As Integer
-        Try
-            CountValue = CInt(Datas(0))
-            ErrorCount = 0
-        Catch ex As Exception
-            CheckErrorCount()
-        End Try
 
         Try
             Select Case ResultCode
                 Case "1" '안 읽은 쪽지 수
-                    MemoLabel.Text = "(" & Format(CountValue, "#,##0") & ")"
+                    MemoLabel.Text = "(" & Format(CInt(Datas(0)), "#,##0") & ")"
             End Select
         Catch ex As Exception
 
@@ -221,13 +215,13 @@ Partial Public Class Form_Main
 
         Try
             GroupWareWebSite = "https://www.groupware.example/member/login/m_login.asp?key=" & EncryptData
-            System.Diagnostics.Process.Start(GroupWareWebSite)
+            ShellOpen(GroupWareWebSite)
         Catch
 
         End Try
     End Sub
 
-    Private Sub PictureBox_Icon_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox_Icon.MouseMove
+    Private Sub PictureBox_Icon_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox_Icon.MouseMove, PictureBox_Title.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ControlDrag(CInt(Me.Handle))
         End If
@@ -237,6 +231,108 @@ Partial Public Class Form_Main
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ControlDrag(CInt(Me.Handle))
         End If
+    End Sub
+
+    Private Sub PictureBox2_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox2.MouseMove
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            ControlResize(CInt(Me.Handle))
+        End If
+    End Sub
+
+    Private Sub PictureBox_Title_DoubleClick(sender As Object, e As EventArgs) Handles PictureBox_Title.DoubleClick
+        PictureBox_Max_MouseUp(sender, Nothing)
+    End Sub
+
+    Private Sub PictureBox_Icon_DoubleClick(sender As Object, e As EventArgs) Handles PictureBox_Icon.DoubleClick
+        Me.Close()
+    End Sub
+
+    '닫기: FormClosing이 트레이로 숨긴다.
+    Private Sub PictureBox_Close_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox_Close.MouseDown
+        PictureBox_Close.Image = Resource_Messenger.닫기3
+    End Sub
+
+    Private Sub PictureBox_Close_MouseHover(sender As Object, e As EventArgs) Handles PictureBox_Close.MouseHover
+        PictureBox_Close.Image = Resource_Messenger.닫기2
+    End Sub
+
+    Private Sub PictureBox_Close_MouseLeave(sender As Object, e As EventArgs) Handles PictureBox_Close.MouseLeave
+        PictureBox_Close.Image = Resource_Messenger.닫기1
+    End Sub
+
+    Private Sub PictureBox_Close_MouseUp(sender As Object, e As MouseEventArgs) Handles PictureBox_Close.MouseUp
+        PictureBox_Close.Image = Resource_Messenger.닫기1
+        Me.Close()
+    End Sub
+
+    Private Sub PictureBox_Min_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox_Min.MouseDown
+        PictureBox_Min.Image = Resource_Messenger.최소화3
+    End Sub
+
+    Private Sub PictureBox_Min_MouseHover(sender As Object, e As EventArgs) Handles PictureBox_Min.MouseHover
+        PictureBox_Min.Image = Resource_Messenger.최소화2
+    End Sub
+
+    Private Sub PictureBox_Min_MouseLeave(sender As Object, e As EventArgs) Handles PictureBox_Min.MouseLeave
+        PictureBox_Min.Image = Resource_Messenger.최소화1
+    End Sub
+
+    Private Sub PictureBox_Min_MouseUp(sender As Object, e As MouseEventArgs) Handles PictureBox_Min.MouseUp
+        PictureBox_Min.Image = Resource_Messenger.최소화1
+        Me.WindowState = FormWindowState.Minimized
+    End Sub
+
+    'WindowFormState가 True(최대화)이면 이전크기 그림, 아니면 최대화 그림
+    Private Sub PictureBox_Max_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox_Max.MouseDown
+        PictureBox_Max.Image = If(WindowFormState, Resource_Messenger.이전크기3, Resource_Messenger.최대화3)
+    End Sub
+
+    Private Sub PictureBox_Max_MouseHover(sender As Object, e As EventArgs) Handles PictureBox_Max.MouseHover
+        PictureBox_Max.Image = If(WindowFormState, Resource_Messenger.이전크기2, Resource_Messenger.최대화2)
+    End Sub
+
+    Private Sub PictureBox_Max_MouseLeave(sender As Object, e As EventArgs) Handles PictureBox_Max.MouseLeave
+        PictureBox_Max.Image = If(WindowFormState, Resource_Messenger.이전크기1, Resource_Messenger.최대화1)
+    End Sub
+
+    Private Sub PictureBox_Max_MouseUp(sender As Object, e As MouseEventArgs) Handles PictureBox_Max.MouseUp
+        If WindowFormState Then
+            PictureBox_Max.Image = Resource_Messenger.최대화1
+            ToolTip.SetToolTip(PictureBox_Max, "크게")
+            Me.WindowState = FormWindowState.Normal
+            WindowFormState = False
+        Else
+            PictureBox_Max.Image = Resource_Messenger.이전크기1
+            ToolTip.SetToolTip(PictureBox_Max, "이전크기로")
+            Me.WindowState = FormWindowState.Maximized
+            WindowFormState = True
+        End If
+    End Sub
+
+    '최대화에서 벗어나면(복원, 최소화) 단추를 다시 "크게"로
+    Private Sub Form_Main_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+        If WindowFormState And Me.WindowState <> FormWindowState.Maximized Then
+            WindowFormState = False
+            PictureBox_Max.Image = Resource_Messenger.최대화1
+            ToolTip.SetToolTip(PictureBox_Max, "크게")
+        End If
+    End Sub
+
+    '검색창 테두리
+    Private Sub Panel1_Paint(sender As Object, e As EventArgs) Handles Panel1.Paint, Panel1.Resize
+        Dim g As Graphics = Panel1.CreateGraphics()
+        g.FillRectangle(Brushes.White, 0, 0, Panel1.Width, Panel1.Height)
+        ControlPaint.DrawBorder(g, Panel1.ClientRectangle, Color.FromArgb(213, 223, 229), ButtonBorderStyle.Solid)
+        g.Dispose()
+    End Sub
+
+    '내 이름을 누르면 상태/로그아웃/끝내기 메뉴
+    Private Sub MyName_Click(sender As Object, e As EventArgs) Handles MyName.Click
+        MiniPopupMenu.Show(MyName, New Point(0, MyName.Height))
+    End Sub
+
+    Private Sub MainMenu_메신저정보_Click(sender As Object, e As EventArgs) Handles MainMenu_메신저정보.Click
+        If Not Form_ProgramInfo.Visible Then Form_ProgramInfo.ShowDialog(Me)
     End Sub
 
     Private Sub txtMyNicName_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtMyNicName.MouseClick

@@ -224,6 +224,18 @@ Partial Public Class Form_Main
     End Sub
 #End Region
 
+#Region "아이디 저장, 병원아이디 저장, 자동 로그인"
+    ' 체크 상태는 바로 저장하고 다음 실행 때 ReadEnvironmentInfo가 읽는다.
+    Private Sub LoginSaveCheckBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IDSaveCheckBox.Click, OFFICECODESaveCheckBox.Click, AutoLoginCheckBox.Click
+        EnvironmentInfo.LoginIDSaveFlag = IDSaveCheckBox.Checked
+        EnvironmentInfo.OfficeCodeSaveFalg = OFFICECODESaveCheckBox.Checked
+        EnvironmentInfo.AutoLogin = AutoLoginCheckBox.Checked
+        WriteRegKey("Software\Alvivio\ElveLia Messenger", "LoginIDSaveFlag", EnvironmentInfo.LoginIDSaveFlag)
+        WriteRegKey("Software\Alvivio\ElveLia Messenger", "OfficeCodeSaveFlag", EnvironmentInfo.OfficeCodeSaveFalg)
+        WriteRegKey("Software\Alvivio\ElveLia Messenger", "AutoLogin", EnvironmentInfo.AutoLogin)
+    End Sub
+#End Region
+
 #Region "화면종료"
     Private Sub MessengerMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Only a user close (the title-bar button, Alt+F4, or Me.Close from the Escape key) is
@@ -240,16 +252,17 @@ Partial Public Class Form_Main
         Else
             ' Any other close reason, such as Application.Exit from Application_Exit or a Windows
             ' shutdown, saves the window bounds to the registry for MessengerMain_Load to restore.
-            ' It then removes the tray icon and ends the process with End.
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "MessengerMainLeft", Me.Left)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "MessengerMainTop", Me.Top)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "MessengerMainWidth", Me.Width)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "MessengerMainHeight", Me.Height)
+            ' It then removes the tray icon, and the program ends once the main form has closed. There
+            ' is no End here: Mono's Application.Exit raises this event while it holds its list of
+            ' forms, and End would wait for finalizers that wait for that list.
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerMainLeft", Me.Left)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerMainTop", Me.Top)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerMainWidth", Me.Width)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerMainHeight", Me.Height)
 
-            ' Disposing the NotifyIcon before End removes it from the notification area at once,
-            ' rather than leaving a stale icon until the mouse passes over it.
+            ' Disposing the NotifyIcon removes it from the notification area at once, rather than
+            ' leaving a stale icon until the mouse passes over it.
             TrayIcon.Dispose()
-            End
         End If
     End Sub
 
@@ -308,10 +321,10 @@ Partial Public Class Form_Main
         Dim ScreenArea As Rectangle = Screen.PrimaryScreen.WorkingArea
         ' Stored bounds default to a window centred in the primary working area. For example, a
         ' 1920-wide area and a width of 375 give a left of 960 - 187 = 773 with integer division.
-        Me.Left = ReadRegKey("Software\Alvivio\BizWiz Messenger", "MessengerMainLeft", ScreenArea.Width \ 2 - Me.Width \ 2)
-        Me.Top = ReadRegKey("Software\Alvivio\BizWiz Messenger", "MessengerMainTop", ScreenArea.Height \ 2 - Me.Height \ 2)
-        Me.Width = ReadRegKey("Software\Alvivio\BizWiz Messenger", "MessengerMainWidth", Me.Width)
-        Me.Height = ReadRegKey("Software\Alvivio\BizWiz Messenger", "MessengerMainHeight", Me.Height)
+        Me.Left = ReadRegKey("Software\Alvivio\ElveLia Messenger", "MessengerMainLeft", ScreenArea.Width \ 2 - Me.Width \ 2)
+        Me.Top = ReadRegKey("Software\Alvivio\ElveLia Messenger", "MessengerMainTop", ScreenArea.Height \ 2 - Me.Height \ 2)
+        Me.Width = ReadRegKey("Software\Alvivio\ElveLia Messenger", "MessengerMainWidth", Me.Width)
+        Me.Height = ReadRegKey("Software\Alvivio\ElveLia Messenger", "MessengerMainHeight", Me.Height)
         ' Clamping keeps the window inside the working area. With Left 1700 and Width 375 on a
         ' 1920-wide area, 2075 exceeds 1920, so Left becomes 1545; negative positions are then
         ' pulled to 0.
@@ -422,7 +435,7 @@ Partial Public Class Form_Main
 #End Region
 
 #Region "쪽지보관함"
-    Private Sub MainMenu_쪽지보관함열기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainMenu_쪽지보관함열기.Click
+    Private Sub MainMenu_쪽지보관함열기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainMenu_쪽지보관함열기.Click, Picture_Memo.Click, MemoLabel.Click
         If Not Form_MemoBox.Visible Then
             ' A newly opened memo box starts at index 0. One that is already open keeps its index
             ' and is only restored from minimised and brought forward.
@@ -473,15 +486,15 @@ Partial Public Class Form_Main
 
 #Region "HOMEPAGE"
     Private Sub TrayPopupMenu_홈페이지가기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrayPopupMenu_홈페이지가기.Click
-        ' Process.Start with a web address opens it in the default browser.
-        System.Diagnostics.Process.Start(CompanyWebSite)
+        ' ShellOpen opens the web address in the default browser.
+        ShellOpen(CompanyWebSite)
     End Sub
 #End Region
 
 #Region "그룹웨어"
     Private Sub TrayPopupMenu_그룹웨어가기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrayPopupMenu_그룹웨어가기.Click
         Try
-            System.Diagnostics.Process.Start(GroupWareWebSite)
+            ShellOpen(GroupWareWebSite)
         Catch
         End Try
     End Sub
@@ -511,7 +524,7 @@ Partial Public Class Form_Main
 #End Region
 
 #Region "메신저열기"
-    Private Sub TrayPopupMenu_메신저열기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrayPopupMenu_메신저열기.Click
+    Private Sub TrayPopupMenu_메신저열기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrayPopupMenu_메신저열기.Click, TrayPopupMenu_로그인.Click
         ' Restores the window from the tray, brings it forward and puts the cursor in the ID box.
         WindowState = FormWindowState.Normal
         Me.Show()

@@ -307,6 +307,22 @@ Partial Public Class Form_Main
     End Sub
 
     ''' <summary>
+    ''' Dragging from the organisation chart carries the selected colleagues as EmpSeqNos, each
+    ''' followed by ChrW(3): the text the chat window (invite) and the memo window (recipients) take
+    ''' as a drop.
+    ''' </summary>
+    Private Sub CompanyTree_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles CompanyTree.ItemDrag
+        Dim UserList As String
+
+        If Not CompanyTree.SelectedNodes.Contains(CType(e.Item, TreeNode)) Then CompanyTree.SelectedNode = CType(e.Item, TreeNode)
+
+        UserList = GetSelectList(CompanyTree, False)
+        If UserList.Length > 0 Then
+            Me.DoDragDrop(UserList, DragDropEffects.Copy)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' The settings dialog opens modally on its first tab, and only when it is not already showing.
     ''' </summary>
     Private Sub PopupMenu_환경설정_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PopupMenu_환경설정.Click
@@ -367,7 +383,7 @@ Partial Public Class Form_Main
     ''' TreeViewUserType in the registry.
     ''' </summary>
     Private Sub PopupMenu_모든사원보기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PopupMenu_모든사원보기.Click
-        WriteRegKey("Software\Alvivio\BizWiz Messenger", "TreeViewUserType", True)
+        WriteRegKey("Software\Alvivio\ElveLia Messenger", "TreeViewUserType", True)
 
         ' When this item is already checked, only the other option is unchecked and nothing is
         ' sent. The "AG" request goes out only when the view actually changes.
@@ -389,7 +405,7 @@ Partial Public Class Form_Main
     ''' only when switching from the other mode.
     ''' </summary>
     Private Sub PopupMenu_접속한사원만보기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PopupMenu_접속한사원만보기.Click
-        WriteRegKey("Software\Alvivio\BizWiz Messenger", "TreeViewUserType", False)
+        WriteRegKey("Software\Alvivio\ElveLia Messenger", "TreeViewUserType", False)
 
         If PopupMenu_접속한사원만보기.Checked = True Then
             PopupMenu_모든사원보기.Checked = False
@@ -624,7 +640,7 @@ Partial Public Class Form_Main
     ''' </summary>
     Private Sub MainMenu_홈페이지가기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainMenu_홈페이지가기.Click
         Try
-            System.Diagnostics.Process.Start(CompanyWebSite)
+            ShellOpen(CompanyWebSite)
         Catch
             Exit Try
         End Try
@@ -632,7 +648,7 @@ Partial Public Class Form_Main
 
     Private Sub MainMenu_그룹웨어가기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainMenu_그룹웨어가기.Click
         Try
-            System.Diagnostics.Process.Start(GroupWareWebSite)
+            ShellOpen(GroupWareWebSite)
         Catch
             Exit Try
         End Try
@@ -740,6 +756,13 @@ Partial Public Class Form_Main
     ''' </summary>
     Private Sub PopupMenu_대화하기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PopupMenu_대화하기.Click
         ShowDialogWindow(True, False)
+    End Sub
+
+    ''' <summary>
+    ''' The file command of the context menu: the same chat window, with the file picker first.
+    ''' </summary>
+    Private Sub PopupMenu_파일보내기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PopupMenu_파일보내기.Click
+        ShowDialogWindow(True, True)
     End Sub
 
     ''' <summary>

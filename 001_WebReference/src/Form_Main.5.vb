@@ -24,7 +24,7 @@ Partial Public Class Form_Main
                                 NewVersion = ArrData(9)
                                 UpdateFile = ArrData(10)
                                 If (NewVersion > MessengerVersion) And (UpdateFlag) Then
-                                    Process.Start(Application.StartupPath + "\Alvivio Messenger Update.exe", """Update:" + UpdateFile + """")
+                                    Process.Start(IO.Path.Combine(Application.StartupPath, "Alvivio Messenger Update.exe"), """Update:" + UpdateFile + """")
                                     Application.Exit()
                                 End If
                             Catch
@@ -44,8 +44,8 @@ Partial Public Class Form_Main
                             LogInProcess()
 
                             '로그인 입력값 저장
-                            If EnvironmentInfo.LoginIDSaveFlag Then WriteRegKey("Software\Alvivio\BizWiz Messenger", "LoginID", MyInfo.LoginID)
-                            If EnvironmentInfo.OfficeCodeSaveFalg Then WriteRegKey("Software\Alvivio\BizWiz Messenger", "OfficeID", MyInfo.OfficeID)
+                            If EnvironmentInfo.LoginIDSaveFlag Then WriteRegKey("Software\Alvivio\ElveLia Messenger", "LoginID", MyInfo.LoginID)
+                            If EnvironmentInfo.OfficeCodeSaveFalg Then WriteRegKey("Software\Alvivio\ElveLia Messenger", "OfficeID", MyInfo.OfficeID)
                         Catch ex As Exception
                             ShowMessageBox(Me, "메디통 메신저", "로그인 중 오류가 발생 했습니다.", ex.ToString, True)
                         Finally

@@ -49,11 +49,11 @@ Partial Public Class Form_Main
             ' Each setting is written only when its flag is set; when the flag is off, the value
             ' already stored stays as it was.
             If EnvironmentInfo.LoginIDSaveFlag = True Then
-                WriteRegKey("Software\Alvivio\BizWiz Messenger", "LoginID", MyInfo.LoginID)
+                WriteRegKey("Software\Alvivio\ElveLia Messenger", "LoginID", MyInfo.LoginID)
             End If
 
             If EnvironmentInfo.OfficeCodeSaveFalg = True Then
-                WriteRegKey("Software\Alvivio\BizWiz Messenger", "OfficeID", MyInfo.OfficeID)
+                WriteRegKey("Software\Alvivio\ElveLia Messenger", "OfficeID", MyInfo.OfficeID)
             End If
 
             '입력된 비밀번호를 암호화해서 레지스트리에 저장한다
@@ -63,8 +63,8 @@ Partial Public Class Form_Main
                 ' LoginIDSaveFlag is off.
                 Dim ByteData() As Byte = EncryptData(MyInfo.LoginPassword)
                 Dim tPassword As String = Convert.ToBase64String(ByteData)
-                WriteRegKey("Software\Alvivio\BizWiz Messenger", "LoginID", MyInfo.LoginID)
-                WriteRegKey("Software\Alvivio\BizWiz Messenger", "LoginPassword", tPassword)
+                WriteRegKey("Software\Alvivio\ElveLia Messenger", "LoginID", MyInfo.LoginID)
+                WriteRegKey("Software\Alvivio\ElveLia Messenger", "LoginPassword", tPassword)
             End If
 
             MainMenu_로그아웃.Enabled = True
@@ -80,7 +80,7 @@ Partial Public Class Form_Main
             ' TreeViewUserType is set to True first and passed as ReadRegKey's third argument. The
             ' result goes through CType to Boolean, so a stored "True" or "False" works, but any
             ' other text throws and ends the login steps.
-            If CType(ReadRegKey("Software\Alvivio\BizWiz Messenger", "TreeViewUserType", TreeViewUserType), Boolean) = True Then
+            If CType(ReadRegKey("Software\Alvivio\ElveLia Messenger", "TreeViewUserType", TreeViewUserType), Boolean) = True Then
                 TreeViewUserType = True
                 PopupMenu_모든사원보기.Checked = True
                 PopupMenu_접속한사원만보기.Checked = False

@@ -114,7 +114,7 @@ Partial Public Class Form_MemoBox
                                                     List_i = List_i + 1
                                                     TempUserInfo = GetUserInfo(UserList)
                                                     ' Builds "[position] name, " per user; the final ",
-                                                    ' " is cut off after the loop. Own login ID is not
+                                                    ' " is cut off after the loop. Own EmpSeqNo is not
                                                     ' excluded here, unlike the content search and the
                                                     ' initial listing.
                                                     TempUserListString = TempUserListString & "[" & TempUserInfo.Position & "] " & TempUserInfo.LoginName & ", "
@@ -211,7 +211,7 @@ Partial Public Class Form_MemoBox
                                         Dim TempFileName As String
                                         ' The .minfo path is rebuilt from the .mdata base name,
                                         ' trimmed; a match with no .minfo adds nothing.
-                                        TempFileName = EnvironmentInfo.FileDialogPath & "\" & IO.Path.GetFileNameWithoutExtension(DataFile).ToString.Trim & ".minfo"
+                                        TempFileName = EnvironmentInfo.FileDialogPath & "\" & IO.Path.GetFileNameWithoutExtension(DataFile).ToString.Trim & ".Minfo"
                                         If IO.File.Exists(TempFileName) Then
                                             TempMemoInfo = Split(My.Computer.FileSystem.ReadAllText(TempFileName, Encoding), vbCrLf)
 
@@ -221,8 +221,8 @@ Partial Public Class Form_MemoBox
                                             With TempUserList
                                                 For Each UserList In TempUserList
                                                     If UserList IsNot Nothing Then
-                                                        ' Own login ID is left out of the partner list here.
-                                                        If Trim(UserList).Length > 0 AndAlso UserList <> MyInfo.LoginID Then
+                                                        ' Own EmpSeqNo is left out of the partner list here.
+                                                        If Trim(UserList).Length > 0 AndAlso UserList <> MyInfo.EmpSeqNo Then
                                                             List_i = List_i + 1
                                                             TempUserInfo = GetUserInfo(UserList)
                                                             TempUserListString = TempUserListString & "[" & TempUserInfo.Position & "] " & TempUserInfo.LoginName & ", "
@@ -543,10 +543,10 @@ Partial Public Class Form_MemoBox
                                     With TempUserList
                                         For Each UserList In TempUserList
                                             If UserList IsNot Nothing Then
-                                                ' Own login ID and blank entries are skipped; an
+                                                ' Own EmpSeqNo and blank entries are skipped; an
                                                 ' empty partner list makes the trim below throw, and
                                                 ' the file is skipped.
-                                                If Trim(UserList).Length > 0 AndAlso UserList <> MyInfo.LoginID Then
+                                                If Trim(UserList).Length > 0 AndAlso UserList <> MyInfo.EmpSeqNo Then
                                                     TempSearchCount = TempSearchCount + 1
                                                     TempUserInfo = GetUserInfo(UserList)
                                                     TempMemoUsersString = TempMemoUsersString & "[" & TempUserInfo.Position & "] " & TempUserInfo.LoginName & ", "

@@ -97,7 +97,7 @@ Partial Public Class Form_MemoBox
         ' Any failure to start the process for the web site is caught and ignored, so the menu
         ' item then does nothing instead of raising an error.
         Try
-            System.Diagnostics.Process.Start(CompanyWebSite)
+            ShellOpen(CompanyWebSite)
         Catch
         End Try
     End Sub

@@ -98,7 +98,7 @@ Public Class Form_Popup
             ShowDialogWindow(ExtraData)
         ElseIf DestinationUrl.Length > 0 Then
             Try
-                Process.Start(DestinationUrl)
+                ShellOpen(DestinationUrl)
             Catch ex As Exception
             End Try
         End If

@@ -96,6 +96,7 @@ Partial Class Form_Setting
         Me.Button5 = New System.Windows.Forms.Button()
         Me.Label11 = New System.Windows.Forms.Label()
         Me.Label12 = New System.Windows.Forms.Label()
+        Me.TabPage4 = New System.Windows.Forms.TabPage()
         Me.GroupBox11 = New System.Windows.Forms.GroupBox()
         Me.Panel7 = New System.Windows.Forms.Panel()
         Me.TextBox_ChangePassword = New System.Windows.Forms.TextBox()
@@ -140,6 +141,7 @@ Partial Class Form_Setting
         Me.GroupBox12.SuspendLayout()
         Me.Panel4.SuspendLayout()
         Me.Panel3.SuspendLayout()
+        Me.TabPage4.SuspendLayout()
         Me.GroupBox11.SuspendLayout()
         Me.Panel7.SuspendLayout()
         Me.Panel8.SuspendLayout()
@@ -158,6 +160,7 @@ Partial Class Form_Setting
         Me.TabControl1.Controls.Add(Me.TabPage1)
         Me.TabControl1.Controls.Add(Me.TabPage2)
         Me.TabControl1.Controls.Add(Me.TabPage3)
+        Me.TabControl1.Controls.Add(Me.TabPage4)
         Me.TabControl1.Controls.Add(Me.TabPage5)
         Me.TabControl1.HotTrack = True
         Me.TabControl1.ImeMode = System.Windows.Forms.ImeMode.NoControl
@@ -978,6 +981,20 @@ Partial Class Form_Setting
         Me.Label12.TabIndex = 51
         Me.Label12.Text = "즐겨찾기 이름"
         '
+        'TabPage4
+        '
+        Me.TabPage4.Controls.Add(Me.Apply_Button4)
+        Me.TabPage4.Controls.Add(Me.Cancel_Button4)
+        Me.TabPage4.Controls.Add(Me.Ok_Button4)
+        Me.TabPage4.Controls.Add(Me.GroupBox11)
+        Me.TabPage4.Controls.Add(Me.GroupBox10)
+        Me.TabPage4.Location = New System.Drawing.Point(4, 22)
+        Me.TabPage4.Name = "TabPage4"
+        Me.TabPage4.Size = New System.Drawing.Size(408, 368)
+        Me.TabPage4.TabIndex = 3
+        Me.TabPage4.Text = "서버/비밀번호"
+        Me.TabPage4.UseVisualStyleBackColor = True
+        '
         'GroupBox11
         '
         Me.GroupBox11.Controls.Add(Me.Panel7)
@@ -1302,6 +1319,7 @@ Partial Class Form_Setting
         Me.Panel4.PerformLayout()
         Me.Panel3.ResumeLayout(False)
         Me.Panel3.PerformLayout()
+        Me.TabPage4.ResumeLayout(False)
         Me.GroupBox11.ResumeLayout(False)
         Me.GroupBox11.PerformLayout()
         Me.Panel7.ResumeLayout(False)
@@ -1384,6 +1402,7 @@ Partial Class Form_Setting
     Friend WithEvents Cancel_Button4 As System.Windows.Forms.Button
     Friend WithEvents Ok_Button4 As System.Windows.Forms.Button
     Friend WithEvents AutoOrgnExpandAll As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
     Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
     Friend WithEvents GroupBox12 As System.Windows.Forms.GroupBox
     Friend WithEvents Label12 As System.Windows.Forms.Label

@@ -157,38 +157,38 @@ Public Class Form_Setting
             EnvironmentInfo.AlarmWaveEffect = AlarmWaveEffect.Checked
             EnvironmentInfo.DialogEndProcess = DialogEndProcessCombo.SelectedIndex
 
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "AutoStart", EnvironmentInfo.AutoStart)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "AutoStart", EnvironmentInfo.AutoStart)
             If EnvironmentInfo.AutoStart = True Then
-                WriteRegKey("Software\\Microsoft\\Windows\\CurrentVersion\\Run", "BizWiz Messenger", System.Diagnostics.Process.GetCurrentProcess.MainModule.FileName)
+                WriteRegKey("Software\Microsoft\Windows\CurrentVersion\Run", "Messenger", System.Diagnostics.Process.GetCurrentProcess.MainModule.FileName)
             Else
-                DeleteRegKey("Software\\Microsoft\\Windows\\CurrentVersion\\Run", "BizWiz Messenger")
+                DeleteRegKey("Software\Microsoft\Windows\CurrentVersion\Run", "Messenger")
             End If
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "AutoLogin", EnvironmentInfo.AutoLogin)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "AutoOrgnExpandAll", EnvironmentInfo.AutoOrgnExpandAll)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "AutoLogin", EnvironmentInfo.AutoLogin)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "AutoOrgnExpandAll", EnvironmentInfo.AutoOrgnExpandAll)
 
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "DoubleClickProcess", EnvironmentInfo.DoubleClickProcess)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "UserViewType", EnvironmentInfo.UserViewType)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "ToolTipViewType_UserPart", EnvironmentInfo.ToolTipViewType_UserPart)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "ToolTipViewType_UserID", EnvironmentInfo.ToolTipViewType_UserID)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "ToolTipViewType_UserName", EnvironmentInfo.ToolTipViewType_UserName)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "ToolTipViewType_UserTel", EnvironmentInfo.ToolTipViewType_UserTel)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "ToolTipViewType_UserHP", EnvironmentInfo.ToolTipViewType_UserHP)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "DoubleClickProcess", EnvironmentInfo.DoubleClickProcess)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "UserViewType", EnvironmentInfo.UserViewType)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "ToolTipViewType_UserPart", EnvironmentInfo.ToolTipViewType_UserPart)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "ToolTipViewType_UserID", EnvironmentInfo.ToolTipViewType_UserID)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "ToolTipViewType_UserName", EnvironmentInfo.ToolTipViewType_UserName)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "ToolTipViewType_UserTel", EnvironmentInfo.ToolTipViewType_UserTel)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "ToolTipViewType_UserHP", EnvironmentInfo.ToolTipViewType_UserHP)
 
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "MemoReceiveCheck", EnvironmentInfo.MemoReceiveCheck)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "FileReceivePath", EnvironmentInfo.FileReceivePath)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "MemoReceiveType", EnvironmentInfo.MemoReceiveType)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "MemoReceiveHideSecond", EnvironmentInfo.MemoReceiveHideSecond)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "AlarmWindowHideFlag", EnvironmentInfo.AlarmWindowHideFlag)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "AlarmWindowHideSecond", EnvironmentInfo.AlarmWindowHideSecond)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "UserLoginAlarm", EnvironmentInfo.UserLoginAlarm)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "DialogAlarm", EnvironmentInfo.DialogAlarm)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "ApproAlarm", EnvironmentInfo.ApproAlarm)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "WaitFlag", EnvironmentInfo.WaitFlag)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "WaitFlagMinute", EnvironmentInfo.WaitFlagMinute)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "AlarmWaveEffect", EnvironmentInfo.AlarmWaveEffect)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "DialogEndProcess", EnvironmentInfo.DialogEndProcess)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "CompanyGroupNicknameView", EnvironmentInfo.CompanyGroupNicknameView)
-            WriteRegKey("Software\Alvivio\BizWiz Messenger", "PrivateGroupNicknameView", EnvironmentInfo.PrivateGroupNicknameView)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "MemoReceiveCheck", EnvironmentInfo.MemoReceiveCheck)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "FileReceivePath", EnvironmentInfo.FileReceivePath)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "MemoReceiveType", EnvironmentInfo.MemoReceiveType)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "MemoReceiveHideSecond", EnvironmentInfo.MemoReceiveHideSecond)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "AlarmWindowHideFlag", EnvironmentInfo.AlarmWindowHideFlag)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "AlarmWindowHideSecond", EnvironmentInfo.AlarmWindowHideSecond)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "UserLoginAlarm", EnvironmentInfo.UserLoginAlarm)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "DialogAlarm", EnvironmentInfo.DialogAlarm)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "ApproAlarm", EnvironmentInfo.ApproAlarm)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "WaitFlag", EnvironmentInfo.WaitFlag)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "WaitFlagMinute", EnvironmentInfo.WaitFlagMinute)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "AlarmWaveEffect", EnvironmentInfo.AlarmWaveEffect)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "DialogEndProcess", EnvironmentInfo.DialogEndProcess)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "CompanyGroupNicknameView", EnvironmentInfo.CompanyGroupNicknameView)
+            WriteRegKey("Software\Alvivio\ElveLia Messenger", "PrivateGroupNicknameView", EnvironmentInfo.PrivateGroupNicknameView)
 
             If Trim(MessengerServerIPText.Text) = "" Then
                 Call ShowMessageBox(Me, "메디통 메신저", "메신저 서버 주소가 없습니다.\n메신저 서버 주소를 입력해 주세요.", "", True)
@@ -196,8 +196,8 @@ Public Class Form_Setting
             Else
                 MessengerServerIP = Trim(MessengerServerIPText.Text)
                 MessengerServerPortNo = CInt(Val(MessengerServerPortNoText.Text))
-                WriteRegKey("Software\Alvivio\BizWiz Messenger", "MessengerServerIP", MessengerServerIP)
-                WriteRegKey("Software\Alvivio\BizWiz Messenger", "MessengerServerPortNo", MessengerServerPortNo)
+                WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerServerIP", MessengerServerIP)
+                WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerServerPortNo", MessengerServerPortNo)
             End If
 
             If MyInfo.LoginFlag = True Then

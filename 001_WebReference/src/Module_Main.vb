@@ -556,6 +556,23 @@ Module Module_Main
 
 #End Region
 
+#Region "Shell Open"
+
+    ''' <summary>
+    ''' Opens an address with the program the desktop gives it, as Process.Start does on Windows.
+    ''' Mono's Process.Start only looks for a program of that name on the PATH and never reaches
+    ''' the desktop's opener, so there the address is handed to xdg-open.
+    ''' </summary>
+    Public Sub ShellOpen(ByVal Target As String)
+        Try
+            System.Diagnostics.Process.Start(Target)
+        Catch ex As System.ComponentModel.Win32Exception When Environment.OSVersion.Platform = PlatformID.Unix
+            System.Diagnostics.Process.Start("xdg-open", """" & Target & """")
+        End Try
+    End Sub
+
+#End Region
+
 #Region "Get Region"
 
     ''' <summary>
@@ -1085,7 +1102,7 @@ Module Module_Main
     ''' EncryptData and DecryptData share this one provider and load RSAXml into it before each use.
     ''' </summary>
     Public RSACSP As New System.Security.Cryptography.RSACryptoServiceProvider()
-    Public RSAXml As String = "<RSAKeyValue><Modulus>RSA_MODULUS_PLACEHOLDER</Modulus><Exponent>RSA_EXPONENT_PLACEHOLDER</Exponent><P>RSA_P_PLACEHOLDER</P><Q>RSA_Q_PLACEHOLDER</Q><DP>RSA_DP_PLACEHOLDER</DP><DQ>RSA_DQ_PLACEHOLDER</DQ><InverseQ>RSA_INVERSEQ_PLACEHOLDER</InverseQ><D>RSA_D_PLACEHOLDER</D></RSAKeyValue>"
+    Public RSAXml As String = "<RSAKeyValue><Modulus>ixQj8XE08MeISiH/1qX5NLOQ4frHgmkQl7Etbt57+zlrI4OQRQlXiqKjc7eRtUNwLNIQ9C3r07DcufB3TJJU+zAVQtbZTGOdvYFB/kYCO3NchvoO1m32Nokg8zKZ3SDlUxi9z+3IrG9T1Ykx9B85mbi6wOLexRADKvkXslDLIJ8=</Modulus><Exponent>AQAB</Exponent><P>kjtF9Xt/Ua4ZXozr/w7E2dqiSVMJWkAm/PdW0ecV7ACLPm4XWaBfoaGRPL0x/Qi1yxClG/TPmU5x0lUx/eh31w==</P><Q>83pUiapeVNRnfLKZQ4KkkI0UhM8j8ie6sLS0HPEbQcvRJujdF9lo5kQj6Ebz4D/Wq8XRjYOxR1xXI8VARGnkeQ==</Q><DP>aiGE4+bvAAw4s2vZ+HLyoh7RPCB9IDiBU4X8SDnMqk22wefLIKyJ29hUfd3ewwQoVSpOexzR8zWA3KQitWKcXw==</DP><DQ>F8AyKO+2nf3OToq5iq1e0j8A5meycPfRLVWjUENwzj1MnMgQcTgjFHtHKWxqc9CmZ0E3zN8w1u46DeI6/7F4uQ==</DQ><InverseQ>XsnG42vdNzvFkydLXrtbwjPEi0W+40jk7rXm6rvzgNTn+3rePaQ/G3PLcI7nHnm7ZdLMjaOC2UkCr9tR8Amrnw==</InverseQ><D>ElMeBULwQcVYjMP8DJEjy7DZJx0+yk0DlakPnmsMFObU2gIMsTvw3+Bb/vQx65suHYm0GCgwyVylSI6JeXpSXe732Ztsleuuugf5jW5JoDLz5rXS4dn9AetEdRHwY7KNGHw80jCHyHmGxhfM/T8s/p0u8iSr99HxKEDSk20UtnE=</D></RSAKeyValue>"
 
 #End Region
 

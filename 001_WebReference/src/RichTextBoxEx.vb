@@ -6,7 +6,8 @@
 ''' click on the text raises LinkClicked with text &amp; Chr(1) &amp; hyperlink. The ranges are
 ''' kept here, not as CFE_LINK or hidden text, because Mono's RichTextBox has neither (and draws a
 ''' line wrongly once it mixes font sizes). The ranges and the controls' character indexes move
-''' with every SelectedText replacement before them.
+''' with every SelectedText replacement before them; a replacement of a control's character hides
+''' the control.
 ''' </summary>
 Public Class RichTextBoxEx
     Inherits System.Windows.Forms.RichTextBox
@@ -65,9 +66,10 @@ Public Class RichTextBoxEx
     End Sub
 
     ''' <summary>
-    ''' Shows control (a child of the form or of a panel) over the character at charIndex and keeps
-    ''' it there while the text scrolls, grows or is resized; it is hidden while that character is
-    ''' out of view, and forgotten once it is taken off its parent.
+    ''' Shows control (a child of the form or of a panel) over the character at charIndex, or just
+    ''' past a link that follows it on that line, and keeps it there while the text scrolls, grows
+    ''' or is resized; it is hidden while that character is out of view, and forgotten once it is
+    ''' taken off its parent.
     ''' </summary>
     Public Sub InsertControl(ByVal control As Control, ByVal charIndex As Integer)
         Dim Item As New ControlPosition
@@ -116,6 +118,76 @@ Public Class RichTextBoxEx
         End Set
     End Property
 
+    ''' <summary>
+    ''' Windows' RichTextBox keeps a colour without its alpha, so Color.FromArgb(0) (the chat's
+    ''' stored default colour) shows black there; Mono's would draw such text invisible.
+    ''' </summary>
+    Public Shadows Property SelectionColor() As Color
+        Get
+            Return MyBase.SelectionColor
+        End Get
+        Set(ByVal value As Color)
+            MyBase.SelectionColor = Color.FromArgb(255, value)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Mono's RichTextBox writes each character above U+007F as \' and all its hex digits, which
+    ''' for one above U+00FF (Hangul, for one) are more than the two \' takes, so the file reads
+    ''' back garbled; such a character is written as \uN? here, RTF's form for it.
+    ''' </summary>
+    Public Shadows Sub SaveFile(ByVal path As String, ByVal fileType As RichTextBoxStreamType)
+        Dim Rtf As String
+        Dim Result As New System.Text.StringBuilder
+        Dim Escapes As New List(Of Integer)
+        Dim Wide As New List(Of Integer)
+        Dim Index, Digits, Code, TextIndex As Integer
+
+        If fileType <> RichTextBoxStreamType.RichText Then
+            MyBase.SaveFile(path, fileType)
+            Exit Sub
+        End If
+
+        Rtf = MyBase.Rtf
+        ' Where each \' is (an escaped backslash is passed over).
+        Index = 0
+        Do While Index < Rtf.Length - 1
+            If Rtf(Index) = "\"c AndAlso Rtf(Index + 1) = "'"c Then Escapes.Add(Index)
+            Index = Index + If(Rtf(Index) = "\"c, 2, 1)
+        Loop
+        ' The text's own characters above U+007F are the last escapes, in order, which tells their
+        ' digits; any escape before them (in a font name) is read as up to four digits.
+        For Each Character As Char In MyBase.Text
+            If Convert.ToInt32(Character) > 127 Then Wide.Add(Convert.ToInt32(Character))
+        Next
+
+        Index = 0
+        For i As Integer = 0 To Escapes.Count - 1
+            Result.Append(Rtf, Index, Escapes(i) - Index)
+            TextIndex = i - (Escapes.Count - Wide.Count)
+            If TextIndex >= 0 Then
+                Code = Wide(TextIndex)
+                Digits = Hex(Code).Length
+            Else
+                Digits = 0
+                Do While Digits < 4 AndAlso Escapes(i) + 2 + Digits < Rtf.Length AndAlso Uri.IsHexDigit(Rtf(Escapes(i) + 2 + Digits))
+                    Digits = Digits + 1
+                Loop
+                Code = Convert.ToInt32("0" & Rtf.Substring(Escapes(i) + 2, Digits), 16)
+            End If
+
+            If Code > 255 Then
+                Result.Append("\u" & CStr(If(Code > 32767, Code - 65536, Code)) & "?")
+            Else
+                Result.Append(Rtf, Escapes(i), 2 + Digits)
+            End If
+            Index = Escapes(i) + 2 + Digits
+        Next
+        Result.Append(Rtf, Index, Rtf.Length - Index)
+
+        IO.File.WriteAllText(path, Result.ToString, System.Text.Encoding.ASCII)
+    End Sub
+
     Public Overrides Property Text() As String
         Get
             Return MyBase.Text
@@ -149,9 +221,13 @@ Public Class RichTextBoxEx
             End If
         Next
 
-        For Each Item As ControlPosition In ControlList
+        For Each Item As ControlPosition In ControlList.ToArray()
             If Item.CharIndex >= Start + Length Then
                 Item.CharIndex = Item.CharIndex + Delta
+            ElseIf Item.CharIndex >= Start AndAlso Length > 0 Then
+                ' Its character was replaced: the control goes with it, as an embedded object would.
+                Item.Control.Visible = False
+                ControlList.Remove(Item)
             End If
         Next
 
@@ -168,6 +244,14 @@ Public Class RichTextBoxEx
                 ControlList.Remove(Item)
             Else
                 CharPoint = Me.GetPositionFromCharIndex(Item.CharIndex)
+                ' A link written just after the control (its "(취소)") stays in view: the control
+                ' moves on past it, as text after an embedded object would.
+                For Each Link As LinkRange In LinkList
+                    Dim TextStart As Point = Me.GetPositionFromCharIndex(Link.Start)
+                    If Link.Start >= Item.CharIndex AndAlso TextStart.Y = CharPoint.Y AndAlso TextStart.X < CharPoint.X + Item.Control.Width Then
+                        CharPoint.X = Math.Max(CharPoint.X, Me.GetPositionFromCharIndex(Link.Start + Link.TextLength).X + 4)
+                    End If
+                Next
                 Item.Control.Location = Item.Control.Parent.PointToClient(Me.PointToScreen(CharPoint))
                 Item.Control.Visible = Item.CharIndex <= Me.TextLength AndAlso CharPoint.Y >= 0 _
                                        AndAlso CharPoint.Y + Item.Control.Height <= Me.ClientSize.Height

@@ -86,15 +86,12 @@ Public Class ServerFixture
                                                   End SyncLock
                                               End Sub
         Server.BeginOutputReadLine()
-        For i As Integer = 1 To 100
-            Try
-                Using Client As New TcpClient("127.0.0.1", Port)
-                End Using
-                Exit For
-            Catch
-                Thread.Sleep(100)
-            End Try
-        Next
+        ' Ready once it says so (a busy machine may take a while to start it).
+        Dim Limit As Date = Now.AddSeconds(90)
+        While Not Log().Contains("TCP listening")
+            If Server.HasExited OrElse Now > Limit Then Throw New InvalidOperationException("server stand-in did not start: " & Log())
+            Thread.Sleep(100)
+        End While
         WebReference.WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerServerIP", "127.0.0.1")
         WebReference.WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerServerPortNo", Port)
     End Sub
@@ -107,7 +104,10 @@ Public Class ServerFixture
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' The messenger's socket is closed first, so the server's end raises no lost-connection box.
+        Run(Sub() If WebReference.MyInfo.LoginFlag Then WebReference.My.MyProject.Forms.Form_Main.Socket.Close())
         If Not Server.HasExited Then Server.Kill()
+        Server.WaitForExit()
     End Sub
 End Class
 
