@@ -131,6 +131,11 @@ Public Class RichTextBoxEx
         End Set
     End Property
 
+    ''' <summary>Mono's SelectAll selects nothing when the text ends with a line break.</summary>
+    Public Shadows Sub SelectAll()
+        Me.Select(0, Me.TextLength)
+    End Sub
+
     ''' <summary>
     ''' Mono's RichTextBox writes each character above U+007F as \' and all its hex digits, which
     ''' for one above U+00FF (Hangul, for one) are more than the two \' takes, so the file reads

@@ -61,22 +61,20 @@ Public Module UI
 End Module
 
 ''' <summary>
-''' The server stand-in, started once for all messenger tests on a free TCP port and the web
-''' service's port of the messenger's setting; the messenger finds it through its registry settings.
+''' The server stand-in, started once for all messenger tests on two free ports; the messenger finds
+''' its TCP port through its registry settings and its web service through its setting's URL.
 ''' </summary>
 Public Class ServerFixture
     Implements IDisposable
 
-    Public ReadOnly Port As Integer
+    Public ReadOnly Port, HttpPort As Integer
     Private ReadOnly Server As Process
     Private ReadOnly Output As New StringBuilder
 
     Public Sub New()
-        Dim Probe As New TcpListener(IPAddress.Loopback, 0)
-        Probe.Start()
-        Port = CType(Probe.LocalEndpoint, IPEndPoint).Port
-        Probe.Stop()
-        Dim Info As New ProcessStartInfo(Path.Combine(Path.GetDirectoryName(GetType(ServerFixture).Assembly.Location), "MessengerServer.exe"), Port & " 38080")
+        Port = FreePort()
+        HttpPort = FreePort()
+        Dim Info As New ProcessStartInfo(Path.Combine(Path.GetDirectoryName(GetType(ServerFixture).Assembly.Location), "MessengerServer.exe"), Port & " " & HttpPort)
         Info.UseShellExecute = False
         Info.RedirectStandardOutput = True
         Server = Process.Start(Info)
@@ -92,9 +90,17 @@ Public Class ServerFixture
             If Server.HasExited OrElse Now > Limit Then Throw New InvalidOperationException("server stand-in did not start: " & Log())
             Thread.Sleep(100)
         End While
+        WebReference.My.MySettings.Default("FirstEIP_Messenger_WebReference_MessengerWebService") = "http://127.0.0.1:" & HttpPort & "/MessengerWebService.asmx"
         WebReference.WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerServerIP", "127.0.0.1")
         WebReference.WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerServerPortNo", Port)
     End Sub
+
+    Private Shared Function FreePort() As Integer
+        Dim Probe As New TcpListener(IPAddress.Loopback, 0)
+        Probe.Start()
+        FreePort = CType(Probe.LocalEndpoint, IPEndPoint).Port
+        Probe.Stop()
+    End Function
 
     ''' <summary>What the server logged so far (one line per request and reply).</summary>
     Public Function Log() As String
@@ -163,11 +169,11 @@ Public Class Peer
     End Sub
 
     ''' <summary>Waits for the next reply or push with that code and returns it from its result character on.</summary>
-    Public Function Expect(ByVal Code As String, Optional ByVal Seconds As Integer = 20) As String
+    Public Function Expect(ByVal Code As String, Optional ByVal Seconds As Integer = 20, Optional ByVal Containing As String = "") As String
         Dim Limit As Date = Now.AddSeconds(Seconds)
         Do
             SyncLock Received
-                Dim Index As Integer = Received.FindIndex(Function(m) m.StartsWith("MS" & Code))
+                Dim Index As Integer = Received.FindIndex(Function(m) m.StartsWith("MS" & Code) AndAlso m.Contains(Containing))
                 If Index >= 0 Then
                     Dim Message As String = Received(Index)
                     Received.RemoveRange(0, Index + 1)

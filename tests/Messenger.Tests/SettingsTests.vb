@@ -176,7 +176,7 @@ Public Class SettingsTests
                     .DialogEndProcessCombo.SelectedIndex = 2
                 End With
             End Sub)
-        Click(Window, "Apply_Button2_Click")
+        Click(Window, "Apply_Button1_Click")
         Run(Sub()
                 Assert.True(Window.Visible, "적용 keeps the window open")
                 Assert.True(EnvironmentInfo.AutoLogin)
@@ -201,7 +201,7 @@ Public Class SettingsTests
                 Assert.Equal("김영희 ", CompanyTreeNodeList("Ukim").Text)
                 Assert.Equal(" 부서 : 메신저개발팀 " & vbCrLf & " 전화 : 02-555-0102 ", CompanyTreeNodeList("Ukim").ToolTipText)
             End Sub)
-        Click(Window, "Ok_Button3_Click")
+        Click(Window, "Ok_Button1_Click")
         Closed("Form_Setting")
         Directory.Delete(Folder)
     End Sub
@@ -249,7 +249,7 @@ Public Class SettingsTests
                 Window.DoubleClickProcessCombo.SelectedIndex = 1
                 Window.DialogEndProcessCombo.SelectedIndex = 2
             End Sub)
-        Click(Window, "Cancel_Button3_Click")
+        Click(Window, "Cancel_Button1_Click")
         Closed("Form_Setting")
         Run(Sub()
                 Assert.Equal(Saved.UserViewType, EnvironmentInfo.UserViewType)
@@ -305,9 +305,9 @@ Public Class SettingsTests
         Click(Window, "Button5_Click")
         SelectLink(Window, 1)
         Click(Window, "Button7_Click")
-        Click(Window, "Apply_Button5_Click")
+        Click(Window, "Apply_Button1_Click")
         WaitFor(Function() LinkItemTitle(2) = "사내 위키" AndAlso Main.FavoriteTree.Nodes(0).Nodes.Count = 2, "the CA reply")
-        Assert.Contains("hong C>S CA회사 홈페이지␃http://127.0.0.1:38080/company/␃사내 위키␃http://127.0.0.1/wiki2␃" & vbLf, Server.Log().Replace(vbCr, ""))
+        Assert.Contains("hong C>S CA회사 홈페이지␃http://127.0.0.1:" & Server.HttpPort & "/company/␃사내 위키␃http://127.0.0.1/wiki2␃" & vbLf, Server.Log().Replace(vbCr, ""))
         Run(Sub()
                 Assert.Equal({"회사 홈페이지", "사내 위키"}, Main.FavoriteTree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
                 Assert.Equal("http://127.0.0.1/wiki2", LinkItem(2))
@@ -316,10 +316,10 @@ Public Class SettingsTests
         SelectLink(Window, 1)
         Run(Sub()
                 Window.LinkText.Text = "그룹웨어"
-                Window.LinkURLText.Text = "http://127.0.0.1:38080/groupware/"
+                Window.LinkURLText.Text = "http://127.0.0.1:" & Server.HttpPort & "/groupware/"
             End Sub)
         Click(Window, "Button5_Click")
-        Click(Window, "Ok_Button5_Click")
+        Click(Window, "Ok_Button1_Click")
         Closed("Form_Setting")
         WaitFor(Function() LinkItemTitle(2) = "그룹웨어", "the CA reply")
     End Sub
@@ -337,21 +337,21 @@ Public Class SettingsTests
                 Window.TextBox_PrevPassword.Text = "jung1234"
                 Window.TextBox_ChangePassword.Text = "abc"
             End Sub)
-        Later(Window, "Apply_Button4_Click", Nothing, EventArgs.Empty)
+        Later(Window, "Apply_Button1_Click", Nothing, EventArgs.Empty)
         Assert.Contains("비밀번호는 최소 4자 이상을 입력해야 합니다.", MessageText())
         Run(Sub()
                 Window.TextBox_PrevPassword.Text = "jung0000"
                 Window.TextBox_ChangePassword.Text = "jung5678"
             End Sub)
-        Later(Window, "Apply_Button4_Click", Nothing, EventArgs.Empty)
+        Later(Window, "Apply_Button1_Click", Nothing, EventArgs.Empty)
         Assert.Contains("비밀번호가 틀립니다.", MessageText())
         Assert.DoesNotContain("jung C>S CC", Server.Log())
         Run(Sub() Window.TextBox_PrevPassword.Text = "jung1234")
-        Later(Window, "Apply_Button4_Click", Nothing, EventArgs.Empty)
+        Later(Window, "Apply_Button1_Click", Nothing, EventArgs.Empty)
         Assert.Contains("비밀번호를 변경했습니다.", MessageText())
         Assert.Contains("jung C>S CC" & MD5Encode("jung1234") & "␃" & MD5Encode("jung5678"), Server.Log())
         Run(Sub() Assert.Equal("", Window.TextBox_ChangePassword.Text))
-        Click(Window, "Cancel_Button4_Click")
+        Click(Window, "Cancel_Button1_Click")
         Closed("Form_Setting")
         ' the new password logs in; then back to the old one
         SessionTests.MainWindow()
@@ -371,7 +371,7 @@ Public Class SettingsTests
                 Assert.False(Window.TextBox_PrevPassword.Enabled, "no password change while logged out")
                 Window.MessengerServerIPText.Text = " "
             End Sub)
-        Later(Window, "Apply_Button4_Click", Nothing, EventArgs.Empty)
+        Later(Window, "Apply_Button1_Click", Nothing, EventArgs.Empty)
         Assert.Contains("메신저 서버 주소가 없습니다.", MessageText())
         Run(Sub() Assert.Equal("127.0.0.1", MessengerServerIP))
         For Each Address As String In {"localhost", "127.0.0.1"}
@@ -379,13 +379,13 @@ Public Class SettingsTests
                     Window.MessengerServerIPText.Text = Address
                     Window.MessengerServerPortNoText.Text = CStr(Server.Port)
                 End Sub)
-            Click(Window, "Apply_Button4_Click")
+            Click(Window, "Apply_Button1_Click")
             Run(Sub()
                     Assert.Equal(Address, MessengerServerIP)
                     Assert.Equal(Server.Port, MessengerServerPortNo)
                 End Sub)
         Next
-        Click(Window, "Cancel_Button4_Click")
+        Click(Window, "Cancel_Button1_Click")
         Closed("Form_Setting")
     End Sub
 
@@ -396,7 +396,7 @@ Public Class SettingsTests
             For Each Mode As Integer In {2, 1}
                 Dim Window As Form_Setting = F9(Main)
                 Run(Sub() Window.DialogEndProcessCombo.SelectedIndex = Mode)
-                Click(Window, "Ok_Button3_Click")
+                Click(Window, "Ok_Button1_Click")
                 Closed("Form_Setting")
                 Dim Chat As Form_Dialog = ChatWithKim(Main)
                 Run(Sub() Chat.TextBox.Text = "설정 시험 " & Mode)
@@ -518,8 +518,8 @@ Public Class SettingsTests
         Using Kim As New Peer(Server.Port, "kim", "kim1234")
             Dim Main As Form_Main = Hong()
             If File.Exists(Opened) Then File.Delete(Opened)
-            Dim Company As String = "http://127.0.0.1:38080/company/"
-            Dim GroupWare As String = "http://127.0.0.1:38080/groupware/"
+            Dim Company As String = "http://127.0.0.1:" & Server.HttpPort & "/company/"
+            Dim GroupWare As String = "http://127.0.0.1:" & Server.HttpPort & "/groupware/"
             Click(Main, "MainMenu_홈페이지가기_Click")
             Assert.Equal({Company}, Browsed())
             Click(Main, "MainMenu_그룹웨어가기_Click")
@@ -548,7 +548,7 @@ Public Class SettingsTests
         Dim Main As Form_Main = SessionTests.MainWindow()
         Dim Window As Form_Setting = F9(Main)
         Run(Sub() Window.DialogApproCheck.Checked = True)
-        Click(Window, "Ok_Button2_Click")
+        Click(Window, "Ok_Button1_Click")
         Closed("Form_Setting")
         Main = Hong()
         WaitFor(Function() Main.ApproLabel.Text = "(3)", "the approval count")
