@@ -501,7 +501,7 @@ Partial Public Class Form_Dialog
 
         Dim SendData As String = "", UserGuid As String
         For Each UserGuid In DialogUserList
-            If UserGuid IsNot Nothing AndAlso UserGuid <> MyInfo.EmpSeqNo And UserGuid.Length > 0 Then
+            If UserGuid IsNot Nothing AndAlso UserGuid <> MyInfo.EmpSeqNo AndAlso UserGuid.Length > 0 Then
                 SendData = SendData & UserGuid & Chr(3)
             End If
         Next

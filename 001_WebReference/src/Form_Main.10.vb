@@ -81,8 +81,9 @@ Partial Public Class Form_Main
     Private Sub ResultReceiveMemo(ByVal ResultCode As String, ByVal Data As String)
         ' Shows an incoming memo. The form is created first so that both delivery modes below can
         ' use it. Data must split into at least seven FSPLIT fields: 0 is the sender ID, 2 the
-        ' text and 6 the office code. The split and field 5 are read before the Try, so a shorter
-        ' reply throws out of this method instead of reaching the Catch.
+        ' text, 6 the office code and 7 the memo's guid, which the window marks read. The split
+        ' and field 5 are read before the Try, so a shorter reply throws out of this method
+        ' instead of reaching the Catch.
         Dim ReceiveForm As New Form_MemoReceive
         Dim CenterForm As Form = Nothing
         Dim Strings() As String
@@ -98,6 +99,7 @@ Partial Public Class Form_Main
             With ReceiveForm
                 .SenderID = Strings(0)
                 .OfficeCode = Strings(6)
+                .MemoGuid = Strings(7)
                 Dim DefaultScrollText As String
                 Dim ScrollTextArray() As String
 
@@ -105,6 +107,8 @@ Partial Public Class Form_Main
                 ' The same Message is reused for the alert text below.
                 Message = GetUserInfo(Strings(0))
                 .SenderIDLabel.Text = "[" & Message.Position & "] " & Message.LoginName
+                .SenderName = .SenderIDLabel.Text
+                .ReceiverName = "[" & MyInfo.Position & "] " & MyInfo.LoginName
                 .ReceiveTimeLabel.Text = CStr(Now)
                 DefaultScrollText = Strings(2)
                 .RichTextBox.Text = Strings(2)

@@ -24,7 +24,7 @@ Public Class ChatTests
 #Region "Steps"
 
     ''' <summary>Hong logged in, with the colleagues (logged in before him) online in his tree.</summary>
-    Private Shared Function LogInHong(ParamArray Online() As String) As Form_Main
+    Friend Shared Function LogInHong(ParamArray Online() As String) As Form_Main
         Dim Main As Form_Main = SessionTests.LogIn("hong", "hong1234")
         WaitFor(Function() Not Main.LoginPanel.Visible, "the main window")
         For Each ID As String In Online
@@ -63,7 +63,7 @@ Public Class ChatTests
     End Function
 
     ''' <summary>The next message of that code whose data satisfies the condition, split on ␂.</summary>
-    Private Shared Function ExpectWhere(ByVal Colleague As Peer, ByVal Code As String, ByVal Condition As Func(Of String, Boolean)) As String()
+    Friend Shared Function ExpectWhere(ByVal Colleague As Peer, ByVal Code As String, ByVal Condition As Func(Of String, Boolean)) As String()
         Do
             Dim Message As String = Colleague.Expect(Code)
             If Condition(Message) Then Return Split(Message, ChrW(2))
@@ -76,7 +76,7 @@ Public Class ChatTests
     End Sub
 
     ''' <summary>Runs a handler that shows a modal dialog, without waiting for it to return.</summary>
-    Private Shared Function RaiseModal(ByVal Target As Object, ByVal Name As String, ParamArray Args() As Object) As Task
+    Friend Shared Function RaiseModal(ByVal Target As Object, ByVal Name As String, ParamArray Args() As Object) As Task
         Return Task.Run(Sub() Raise(Target, Name, Args))
     End Function
 
@@ -95,7 +95,7 @@ Public Class ChatTests
     End Sub
 
     ''' <summary>Answers the open question box: True presses 예/저장, False the other button.</summary>
-    Private Shared Sub AnswerQuestion(ByVal Yes As Boolean)
+    Friend Shared Sub AnswerQuestion(ByVal Yes As Boolean)
         WaitFor(Function() OpenForm("Form_QuestionBox") IsNot Nothing, "the question box")
         Dim Box As Form = OpenForm("Form_QuestionBox")
         Raise(Box, If(Yes, "Ok_Button_Click", "Close_Button_Click"), Box, EventArgs.Empty)
