@@ -25,7 +25,7 @@ Public Class MemoTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Run(Sub()
                 EnvironmentInfo = Saved
-                For Each Open As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Name.StartsWith("Form_Memo") OrElse f.Name = "Form_Popup").ToArray()
+                For Each Open As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Name.StartsWith("Form_Memo") OrElse f.Name = "Form_MiniDialogBox").ToArray()
                     Open.Close()
                 Next
             End Sub)
@@ -237,8 +237,8 @@ Public Class MemoTests
             WaitFor(Function() Main.MemoLabel.Text.StartsWith("("), "the count")
             Dim Before As Integer = Unread(Main)
             Dim Guid As String = Write(KimPeer, Kim, "점심 같이 하실래요?")
-            WaitFor(Function() OpenForm("Form_Popup") IsNot Nothing, "the popup")
-            Dim Popup As Form_Popup = CType(OpenForm("Form_Popup"), Form_Popup)
+            WaitFor(Function() OpenForm("Form_MiniDialogBox") IsNot Nothing, "the popup")
+            Dim Popup As Form_Popup = CType(OpenForm("Form_MiniDialogBox"), Form_Popup)
             Assert.Equal("쪽지알림", Run(Function() Popup.TitleLabel.Text))
             WaitFor(Function() Unread(Main) = Before + 1, "the count going up")
 
@@ -262,7 +262,7 @@ Public Class MemoTests
             Dim Guid As String = Write(KimPeer, Kim, "바로 보기")
             Dim Memo As Form_MemoReceive = Window(Guid)
             Assert.True(Run(Function() Memo.Visible))
-            Assert.Null(OpenForm("Form_Popup"))
+            Assert.Null(OpenForm("Form_MiniDialogBox"))
         End Using
     End Sub
 
@@ -284,7 +284,7 @@ Public Class MemoTests
             Assert.Contains(" - 보낸 사람 : [대리] 김영희", Run(Function() Forward.RichTextBox.Text))
             Pick(Forward, Lee)
             Send(Forward, "창에서 전달합니다")
-            Assert.Equal({Kim, Lee, "창에서 전달합니다"}, Delivered(LeePeer).Take(3).ToArray())
+            Assert.Equal({Hong, Lee, "창에서 전달합니다"}, Delivered(LeePeer).Take(3).ToArray())
             Assert.Contains("hong C>S AY" & Guid & "␂" & Hong & "␂" & Lee, Server.Log())
 
             Confirm(Memo, "Icon3_Click")
