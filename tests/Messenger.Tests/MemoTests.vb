@@ -118,8 +118,8 @@ Public Class MemoTests
     End Function
 
     ''' <summary>Runs a memo box command that asks first, and answers 예.</summary>
-    Private Shared Sub Confirm(ByVal Target As Object, ByVal Name As String)
-        Dim Pending As Task = ChatTests.RaiseModal(Target, Name, Target, EventArgs.Empty)
+    Private Shared Sub Confirm(ByVal Target As Object, ByVal Name As String, ParamArray Args() As Object)
+        Dim Pending As Task = ChatTests.RaiseModal(Target, Name, If(Args.Length > 0, Args, {Target, EventArgs.Empty}))
         ChatTests.AnswerQuestion(True)
         Pending.Wait()
     End Sub
@@ -334,9 +334,11 @@ Public Class MemoTests
             Dim Guid As String = Write(KimPeer, Kim, "보관할 쪽지")
             Write(KimPeer, Kim, "지울 받은 쪽지")
             Dim Box As Form_MemoBox = OpenBox(Main)
-            Dim Memo As Form_MemoSend = Opens(Box, "Icon1_Click", Box, EventArgs.Empty)
-            Run(Sub() Memo.MemoUserList = {Kim})
-            Send(Memo, "지울 보낸 쪽지")
+            For Each Text As String In {"지울 보낸 쪽지", "지울 보낸 쪽지 둘"}
+                Dim Memo As Form_MemoSend = Opens(Box, "Icon1_Click", Box, EventArgs.Empty)
+                Run(Sub() Memo.MemoUserList = {Kim})
+                Send(Memo, Text)
+            Next
 
             Choose(Box, "보관할 쪽지")
             DoubleClick(Box)
@@ -356,13 +358,15 @@ Public Class MemoTests
             Confirm(Box, "Icon4_Click")
 
             ShowBox(Box, "보낸 쪽지함")
-            Choose(Box, "지울 보낸 쪽지")
+            Choose(Box, "지울 보낸 쪽지 둘")
+            Row(Box, "지울 보낸 쪽지")
             Dim Sent As Form_MemoSend = Opens(Box, "ListView_MouseDoubleClick", Box.ListView, New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
-            Assert.True(Run(Function() Sent.RichTextBox.ReadOnly AndAlso Sent.RichTextBox.Text = "지울 보낸 쪽지"))
+            Assert.True(Run(Function() Sent.RichTextBox.ReadOnly AndAlso Sent.RichTextBox.Text = "지울 보낸 쪽지 둘"))
+            ' Ctrl+A and Delete empty the whole sent box.
             Raise(Box, "ListView_KeyDown", Box.ListView, New KeyEventArgs(Keys.Control Or Keys.A))
             Assert.Equal(Run(Function() Box.ListView.Items.Count), Run(Function() Box.ListView.SelectedItems.Count))
-            Choose(Box, "지울 보낸 쪽지")
-            Confirm(Box, "Icon4_Click")
+            Confirm(Box, "ListView_KeyDown", Box.ListView, New KeyEventArgs(Keys.Delete))
+            WaitFor(Function() Box.LabelInfo.Text = "보낸 쪽지함에 쪽지가 없습니다.", "the empty sent box")
 
             ' What the server kept: each box asked again.
             For Each Name As String In {"받은 쪽지함", "쪽지 보관함", "보낸 쪽지함"}
