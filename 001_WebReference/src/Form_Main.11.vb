@@ -37,6 +37,18 @@ Partial Public Class Form_Main
         Select Case ResultCode
             Case "1"
                 Dim UserWindow As Form_Dialog
+                ' The server names the user by LoginID; the trees compare LoginIDs, the chat
+                ' windows EmpSeqNos. GetUserInfo takes either key, so both are known here.
+                Dim Who As UserInfoType = GetUserInfo(ArrData(0))
+                Dim WhoLogin As String = If(UCase(Mid(Who.LoginID, 1, 1)) = "U", Mid(Who.LoginID, 2), ArrData(0))
+                Dim WhoEmp As String = If(Who.EmpSeqNo <> "", Who.EmpSeqNo, ArrData(0))
+                Dim IsWho As Func(Of String, Boolean) = Function(Key) Key <> "" AndAlso (Key = WhoLogin OrElse Key = WhoEmp OrElse Key = ArrData(0))
+                If ArrData.Length < 2 Then Exit Sub
+                ' One's own nickname, also when the company tree is empty.
+                If IsWho(MyInfo.LoginID) OrElse IsWho(MyInfo.EmpSeqNo) Then
+                    txtMyNicName.Text = Trim(ArrData(1))
+                    MyInfo.NickName = Trim(ArrData(1))
+                End If
                 Try
                     ' BeginUpdate stops the tree from redrawing while node texts are rewritten.
                     ' The matching EndUpdate after the loop lets it draw once.
@@ -53,7 +65,7 @@ Partial Public Class Form_Main
                         UserInfo = UserNode.Tag
                         ' Tree node IDs have a leading "U" that the server ID lacks. For example,
                         ' a node with LoginID "U1234" matches ArrData(0) = "1234".
-                        If Mid(UserInfo.LoginID, 1, 1) = "U" And Mid(UserInfo.LoginID, 2) = ArrData(0) Then
+                        If Mid(UserInfo.LoginID, 1, 1) = "U" And IsWho(Mid(UserInfo.LoginID, 2)) Then
                             UserInfo.NickName = Trim(ArrData(1))
                             ' Picks the status suffix for the node text from the login state.
                             ' State 0 gives no suffix.
@@ -102,7 +114,7 @@ Partial Public Class Form_Main
                     ' for that user is updated.
                     For Each UserNode In PrivateTreeNodeList
                         UserInfo = UserNode.Tag
-                        If Mid(UserInfo.LoginID, 1, 1) = "U" And Mid(UserInfo.LoginID, 2) = ArrData(0) Then
+                        If Mid(UserInfo.LoginID, 1, 1) = "U" And IsWho(Mid(UserInfo.LoginID, 2)) Then
                             UserInfo.NickName = Trim(ArrData(1))
                             Select Case UserInfo.LoginState
                                 Case 0
@@ -137,7 +149,7 @@ Partial Public Class Form_Main
                     ' dialog qualifies when its DestinationID equals the bare ID.
                     For Each UserWindow In UserDialogList.Values
                         If UserWindow.DialogType = 0 Then
-                            If UserWindow.DestinationID = ArrData(0) Then
+                            If IsWho(UserWindow.DestinationID) Then
                                 ' The title comes from GetUserInfo for that ID rather than from a
                                 ' tree node's record. When the nickname is empty, the parentheses
                                 ' are omitted.

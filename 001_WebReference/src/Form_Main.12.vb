@@ -20,6 +20,18 @@ Partial Public Class Form_Main
 
         Dim tmpStr As String
 
+        ' The server names the colleague by LoginID; the trees compare LoginIDs, the chat windows
+        ' and file transfers EmpSeqNos. GetUserInfo takes either key, so both are known here and
+        ' each place is compared with its own (either key in the message is accepted).
+        Dim WhoLogin As String = ""
+        Dim WhoEmp As String = ""
+        If SignalArray.Length > 0 Then
+            Dim Who As UserInfoType = GetUserInfo(SignalArray(0))
+            WhoLogin = If(UCase(Mid(Who.LoginID, 1, 1)) = "U", Mid(Who.LoginID, 2), SignalArray(0))
+            WhoEmp = If(Who.EmpSeqNo <> "", Who.EmpSeqNo, SignalArray(0))
+        End If
+        Dim IsWho As Func(Of String, Boolean) = Function(Key) Key <> "" AndAlso (Key = WhoLogin OrElse Key = WhoEmp OrElse Key = SignalArray(0))
+
         ' Only result code 1 is handled; any other code matches no Case and the call changes
         ' nothing.
         Select Case ResultCode
@@ -34,7 +46,7 @@ Partial Public Class Form_Main
                             ' Person ids start with U and group ids with G, so Mid(…, 2) strips
                             ' the letter before comparing with the message id; a group node never
                             ' matches.
-                            If Mid(tmpUserInfo.LoginID, 1, 1) = "U" And Mid(tmpUserInfo.LoginID, 2) = SignalArray(0) Then
+                            If Mid(tmpUserInfo.LoginID, 1, 1) = "U" And IsWho(Mid(tmpUserInfo.LoginID, 2)) Then
                                 If EnvironmentInfo.UserLoginAlarm = True Then
                                     ' The pop-up and sound fire only on the step from offline (0)
                                     ' to online (1), tested before LoginState is overwritten
@@ -133,7 +145,7 @@ Partial Public Class Form_Main
                         ' is scanned and every matching node is updated and its group recounted.
                         For Each nodeChildren In PrivateTreeNodeList
                             tmpUserInfo = nodeChildren.Tag
-                            If Mid(tmpUserInfo.LoginID, 1, 1) = "U" And Mid(tmpUserInfo.LoginID, 2) = SignalArray(0) Then
+                            If Mid(tmpUserInfo.LoginID, 1, 1) = "U" And IsWho(Mid(tmpUserInfo.LoginID, 2)) Then
                                 tmpUserInfo.LoginState = SignalArray(1)
                                 nodeChildren.ImageIndex = tmpUserInfo.LoginState + 2
                                 nodeChildren.SelectedImageIndex = tmpUserInfo.LoginState + 2
@@ -240,8 +252,8 @@ Partial Public Class Form_Main
                         ' On logout, file sending and downloading tied to this colleague's id are
                         ' cancelled in every window, whatever its type.
                         If SignalArray(1) = "0" Then
-                            tmpDialog.FileSendCancel("", SignalArray(0))
-                            tmpDialog.FileDownloadCancel("", SignalArray(0))
+                            tmpDialog.FileSendCancel("", WhoEmp)
+                            tmpDialog.FileDownloadCancel("", WhoEmp)
                         End If
 
                         ' Type 0 windows track a single DestinationID and are refreshed on any
@@ -249,7 +261,7 @@ Partial Public Class Form_Main
                         ' logout.
                         If tmpDialog.DialogType = 0 Then
 
-                            If tmpDialog.DestinationID = SignalArray(0) Then
+                            If IsWho(tmpDialog.DestinationID) Then
                                 ' The partner's record is read through GetUserInfo, and its
                                 ' LoginState drives both the status picture and the notice text
                                 ' below.
@@ -400,14 +412,16 @@ Partial Public Class Form_Main
                             ' Group windows react only to a logout, and only when the colleague is
                             ' still listed as a member of that chat.
                             If SignalArray(1) = 0 Then
-                                If Array.IndexOf(Of String)(tmpDialog.DialogUserList, SignalArray(0)) > -1 Then
+                                Dim Member As Integer = Array.IndexOf(Of String)(tmpDialog.DialogUserList, WhoEmp)
+                                If Member < 0 Then Member = Array.IndexOf(Of String)(tmpDialog.DialogUserList, SignalArray(0))
+                                If Member > -1 Then
                                     With tmpDialog
                                         tmpUserInfo = GetUserInfo(SignalArray(0))
                                         ' The member's slot is blanked rather than removed, so the
                                         ' array keeps its length and later IndexOf searches no
                                         ' longer find that id; DialogUserCount is lowered
                                         ' separately.
-                                        .DialogUserList(Array.IndexOf(Of String)(tmpDialog.DialogUserList, SignalArray(0))) = ""
+                                        .DialogUserList(Member) = ""
                                         .DialogUserCount -= 1
 
                                         If tmpUserInfo.NickName.Length > 0 Then

@@ -172,21 +172,35 @@ Partial Public Class Form_Main
 
         Select Case ResultCode
             Case "1"
-                TargetTreeNode = CompanyTreeNodeList.Item("U" & PrivateNodes(1))
-                ' The lookup happens before the Try, so an exception here is not caught by the
-                ' handler below.
+                ' The request carried the EmpSeqNo and the LoginID; the reply names the friend
+                ' by either. GetUserInfo takes both, and the company node is keyed by LoginID.
+                ' The group is named with its "G" or without.
+                If PrivateNodes.Length < 2 Then Exit Sub
+                Dim Who As UserInfoType = GetUserInfo(PrivateNodes(1))
+                If Not CompanyTreeNodeList.TryGetValue(Who.LoginID, TargetTreeNode) AndAlso Not CompanyTreeNodeList.TryGetValue("U" & PrivateNodes(1), TargetTreeNode) Then
+                    ShowMessageBox(Me, "메디통 메신저", "친구 추가 처리중 오류가 발생 했습니다.\n조직도에 없는 사원입니다.", PrivateNodes(1), True)
+                    Exit Sub
+                End If
                 TargetTreeNodeUserInfo = TargetTreeNode.Tag
 
                 Try
                     For Each PrivateGroupNode As TreeNode In PrivateTreeNodeList
                         PrivateTreeNodeUserInfo = PrivateGroupNode.Tag
 
-                        If PrivateTreeNodeUserInfo.LoginID = PrivateNodes(0) Then
+                        If Mid(PrivateTreeNodeUserInfo.LoginID, 1, 1) = "G" AndAlso (PrivateTreeNodeUserInfo.LoginID = PrivateNodes(0) OrElse PrivateTreeNodeUserInfo.LoginID = "G" & PrivateNodes(0)) Then
+                            ' The same colleague twice in one group is not added again.
+                            Dim Already As Boolean = False
+                            For Each Member As TreeNode In PrivateGroupNode.Nodes
+                                If CType(Member.Tag, UserInfoType).LoginID = TargetTreeNodeUserInfo.LoginID Then Already = True
+                            Next
+                            If Already Then Exit For
                             ' The new node takes the company node's text and shares its Tag
                             ' record, so it shows the same label and status data.
                             Dim NewTreeNode As TreeNode = PrivateGroupNode.Nodes.Add(TargetTreeNode.Text)
+                            Dim FriendInfo As UserInfoType = TargetTreeNodeUserInfo
+                            FriendInfo.PrivateGroupNode = PrivateGroupNode
                             With NewTreeNode
-                                .Tag = TargetTreeNode.Tag
+                                .Tag = FriendInfo
                                 ' The image index is LoginState offset by 2, e.g. LoginState 0
                                 ' gives image 2 and LoginState 1 gives image 3.
                                 .ImageIndex = TargetTreeNodeUserInfo.LoginState + 2
