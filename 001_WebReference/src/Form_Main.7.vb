@@ -302,7 +302,9 @@ Partial Public Class Form_Main
                             NextTreeNodeUserInfo = TargetNode.Tag
                             If NextTreeNodeUserInfo.LoginID = "G" & PrivateNodes(0).ToString Then
 
-                                PrivateTree.Nodes.Remove(PrivateTreeNode)
+                                ' The friend sits under its group, not among the tree's roots (Mono's
+                                ' Nodes.Remove leaves a node of another collection where it is).
+                                PrivateTreeNode.Remove()
                                 PrivateTreeNodeList.Remove(PrivateTreeNode)
                                 ' Leaves the loop right after the removal, because
                                 ' PrivateTreeNodeList was changed during its own enumeration.
