@@ -163,6 +163,11 @@ Partial Public Class Form_Main
     End Sub
 #End Region
 
+#Region "프로필 사진"
+    ''' <summary>The photo Form_Profile sent with CB, shown in MyImage when the CB reply is 1.</summary>
+    Public PendingProfileImage As Image
+#End Region
+
 #Region "자동 자리비움"
     ''' <summary>Whole minutes without a key or mouse action, counted by WaitTimer.</summary>
     Private IdleMinutes As Integer

@@ -470,7 +470,21 @@ Partial Public Class Form_Main
         ' password replies that error is code "3".
         Select Case ResultCode
             Case "1"
+                ' The photo just sent (Form_Profile) becomes the main window's own photo, drawn to
+                ' its size as the login draws the downloaded one.
+                If PendingProfileImage IsNot Nothing Then
+                    Dim bmp As New Bitmap(MyImage.Width, MyImage.Height)
+                    Using gr As Graphics = Graphics.FromImage(bmp)
+                        gr.Clear(Color.White)
+                        gr.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+                        gr.DrawImage(PendingProfileImage, New Rectangle(-1, -1, MyImage.Width + 1, MyImage.Height + 1), New Rectangle(0, 0, PendingProfileImage.Width, PendingProfileImage.Height), GraphicsUnit.Pixel)
+                    End Using
+                    MyImage.Visible = True
+                    MyImage.Image = bmp
+                End If
+                PendingProfileImage = Nothing
             Case "2"
+                PendingProfileImage = Nothing
                 ShowMessageBox(Me, "메디통 메신저", "프로필 이미지 변경을 실패 했습니다.\n서버오류: 서버 내부 오류", "", True)
             Case "9"
                 ShowMessageBox(Me, "메디통 메신저", "프로필 이미지 변경을 실패 했습니다.\n서버오류: 데이터베이스 접속 오류", "", True)

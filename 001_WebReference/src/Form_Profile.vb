@@ -69,7 +69,8 @@ Public Class Form_Profile
 
             ProfileImage.Image = bmp
 
-            '//프로필 이미지 변경 요청
+            '//프로필 이미지 변경 요청 (the main window's photo follows once the server accepts it)
+            Form_Main.PendingProfileImage = bm
             Form_Main.Socket.SendData("CB" & IO.Path.GetFileName(FileDialog.FileName) & Chr(2) & Convert.ToBase64String(FileData))
 
         Catch ex As Exception

@@ -507,6 +507,66 @@ Public Class DirectoryTests
         End Using
     End Sub
 
+
+    <Fact>
+    Public Sub A_colleague_logging_out_is_told_in_the_group_chat()
+        Using Kim As New Peer(Server.Port, "kim", "kim1234")
+            Dim Lee As New Peer(Server.Port, "lee", "lee1234")
+            LogInHong("kim", "lee")
+            Dim Guid As String = System.Guid.NewGuid().ToString() & "-20230002"
+            Dim Members As String = "20230002" & ChrW(3) & "20230001" & ChrW(3) & "20230003" & ChrW(3)
+            Kim.Send("AQ" & Guid & S2 & "20230002" & S2 & Members & S2 & "굴림" & ChrW(3) & "9" & ChrW(3) & "0" & ChrW(3) & "-16777216" & S2 & "모두 모였나요?" & S2 & "1")
+            WaitFor(Function() UserDialogList.ContainsKey(Guid), "the group chat")
+            Dim Room As Form_Dialog = Run(Function() UserDialogList(Guid))
+            ' The server names lee by LoginID; the room lists its members by EmpSeqNo.
+            Lee.Dispose()
+            WaitFor(Function() Room.RichTextBox.Text.Contains("[사원] 이철수 (신입) 님이 로그아웃 했습니다."), "lee's logout in the room")
+            WaitFor(Function() Room.RichTextBox.Text.Contains("현재 2 명이 대화에 참여중 입니다."), "the count in the room")
+            Run(Sub()
+                    Assert.True(Room.TextBox.Visible)
+                    Assert.DoesNotContain("20230003", Room.DialogUserList)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub State_and_nickname_named_by_EmpSeqNo_reach_the_trees_and_the_chat_too()
+        Using Kim As New Peer(Server.Port, "kim", "kim1234")
+            Dim Main As Form_Main = LogInHong("kim")
+            Dim Chat As Form_Dialog = ChatWith(Main, "kim")
+            Raise(Main, "ResultUserStateChange", "1", "20230002" & S2 & "6")
+            Raise(Main, "ResultUserNickNameChange", "1", "20230002" & S2 & "출장 중")
+            Run(Sub()
+                    Assert.Equal("[대리] 김영희 (출장 중) [외근 중]", CompanyTreeNodeList("Ukim").Text)
+                    Assert.Equal("[대리] 김영희 (출장 중) [외근 중]", Member(PrivateGroup("친한 동료"), "kim").Text)
+                    Assert.Contains("[대리] 김영희 님이 [외근 중] 이므로 응답하지 않을 수 있습니다.", Chat.UserOtherText.Text)
+                    Assert.Equal("[대리] 김영희 (출장 중) 님과의 대화", Chat.Text)
+                End Sub)
+            Raise(Main, "ResultUserStateChange", "1", "kim" & S2 & "1")
+            Raise(Main, "ResultUserNickNameChange", "1", "kim" & S2 & "")
+            Run(Sub()
+                    Assert.Equal("[대리] 김영희 [온라인]", CompanyTreeNodeList("Ukim").Text)
+                    Assert.Equal("", Chat.UserOtherText.Text)
+                    Assert.Equal("[대리] 김영희 님과의 대화", Chat.Text)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Colleagues_dropped_back_on_the_company_tree_change_nothing()
+        Dim Main As Form_Main = LogInHong()
+        ClickNode(Main, Main.CompanyTree, CompanyNode("kim"), MouseButtons.Left)
+        Dim Texts As Func(Of String) = Function() Run(Function() String.Join("|", CompanyTreeNodeList.Values.Select(Function(n) n.Text & "@" & If(n.Parent Is Nothing, "", n.Parent.Text))))
+        Dim Was As String = Texts()
+        Dim At As Point = Run(Function() Main.CompanyTree.PointToScreen(New Point(CompanyTreeNodeList("Ulee").Bounds.X + 5, CompanyTreeNodeList("Ulee").Bounds.Y + 5)))
+        Dim Args As New DragEventArgs(New DataObject(DataFormats.StringFormat, "20230002" & ChrW(3)), 0, At.X, At.Y, DragDropEffects.Copy, DragDropEffects.Copy)
+        Raise(Main, "CompanyTree_DragDrop", Main.CompanyTree, Args)
+        Raise(Main, "CompanyTree_MouseLeave", Main.CompanyTree, EventArgs.Empty)
+        Assert.Equal(DragDropEffects.None, Args.Effect)
+        Assert.Equal(Was, Texts())
+        Run(Sub() Assert.Same(CompanyTreeNodeList("Ukim"), Main.CompanyTree.SelectedNode))
+    End Sub
+
 #End Region
 
 #Region "Profiles"
@@ -525,6 +585,88 @@ Public Class DirectoryTests
         MenuOn(Main, Main.CompanyTree, CompanyNode("kim"), Main.PopupMenu_프로필)
         WaitFor(Function() UserProfileList.Values.Any(Function(p) p.DestinationID = "kim"), "kim's profile")
         Run(Sub() Assert.Equal("김영희 님의 프로필", UserProfileList.Values.First(Function(p) p.DestinationID = "kim").Label_Title.Text))
+    End Sub
+
+
+    Private Shared Function ProfileOf(ByVal LoginID As String) As Form_Profile
+        WaitFor(Function() UserProfileList.Values.Any(Function(p) p.DestinationID = LoginID AndAlso p.Visible), LoginID & "'s profile")
+        Return Run(Function() UserProfileList.Values.First(Function(p) p.DestinationID = LoginID))
+    End Function
+
+    <Fact>
+    Public Sub Profiles_open_from_the_chat_and_the_memo_windows()
+        Using Kim As New Peer(Server.Port, "kim", "kim1234")
+            Dim Main As Form_Main = LogInHong("kim")
+            ' The chat's participants menu (its title), then the colleague's item.
+            Dim Chat As Form_Dialog = ChatWith(Main, "kim")
+            Raise(Chat, "DialogTitle_Click", Chat.DialogTitle, EventArgs.Empty)
+            Run(Sub()
+                    Dim Visible As Boolean = Chat.UserListMenu.Visible
+                    Chat.UserListMenu.Close()
+                    Assert.True(Visible)
+                    Assert.Contains(Chat.UserListMenu.Items.Cast(Of ToolStripItem), Function(i) i.Text.StartsWith("[팀장] 홍길동"))
+                    Chat.UserListMenu.Items.Cast(Of ToolStripItem).First(Function(i) i.Text.StartsWith("[대리] 김영희")).PerformClick()
+                End Sub)
+            Dim Profile As Form_Profile = ProfileOf("kim")
+            Run(Sub() Assert.Equal("김영희 님의 프로필", Profile.Label_Title.Text))
+            Run(Sub() Profile.Close())
+            ' A memo from the colleague, shown at once; its profile link.
+            Run(Sub() EnvironmentInfo.MemoReceiveType = 1)
+            Kim.Send("AS20230002" & S2 & "20230001" & S2 & "profile test" & S2 & S2 & "1" & S2 & "0" & S2 & "ALV01")
+            Dim MemoGuid As String = Kim.Expect("AZ").Substring(1)
+            Try
+                WaitFor(Function() OpenForm("Form_MemoReceive") IsNot Nothing, "the memo window")
+                Dim Memo As Form = OpenForm("Form_MemoReceive")
+                Raise(Memo, "LinkLabel4_LinkClicked", Memo, Nothing)
+                Dim FromMemo As Form_Profile = ProfileOf("kim")
+                Run(Sub() Assert.Equal("김영희 님의 프로필", FromMemo.Label_Title.Text))
+                Run(Sub() Memo.Close())
+            Finally
+                ' Logged out first: a second log-in as hong would force this one out.
+                SessionTests.MainWindow()
+                Using Hong As New Peer(Server.Port, "hong", "hong1234")
+                    Hong.Send("AX" & MemoGuid)
+                    Hong.Expect("AX")
+                End Using
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_click_on_the_own_photo_changes_it()
+        Dim Main As Form_Main = LogInHong()
+        Dim Red As String = Path.Combine(Path.GetTempPath(), "i6-photo-" & Guid.NewGuid.ToString("N") & ".png")
+        Using Photo As New Bitmap(60, 80)
+            Using g As Graphics = Graphics.FromImage(Photo)
+                g.Clear(Color.Red)
+            End Using
+            Photo.Save(Red, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Try
+            Raise(Main, "MyImage_Click", Main.MyImage, EventArgs.Empty)
+            Dim Own As Form_Profile = ProfileOf("hong")
+            Run(Sub() Assert.NotEqual(Color.Red.ToArgb, CType(Own.ProfileImage.Image, Bitmap).GetPixel(30, 30).ToArgb))
+            Later(Own, "ProfileImage_Click", Own.ProfileImage, EventArgs.Empty)
+            ' Mono's file dialog: its form knows the dialog (CommonDialog.DialogForm.owner).
+            WaitFor(Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType.Name = "DialogForm" AndAlso f.Visible), "the file dialog")
+            Run(Sub()
+                    Dim DialogForm As Form = Application.OpenForms.Cast(Of Form).First(Function(f) f.GetType.Name = "DialogForm" AndAlso f.Visible)
+                    Dim Dialog As Object = DialogForm.GetType.GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(DialogForm)
+                    Dim Field As Func(Of String, Object) = Function(Name) GetType(FileDialog).GetField(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dialog)
+                    CType(Field("fileNameComboBox"), ComboBox).Text = Red
+                    CType(Field("openSaveButton"), Button).PerformClick()
+                End Sub)
+            WaitFor(Function() Server.Log().Contains("hong C>S CB" & Path.GetFileName(Red) & "␂"), "the CB request")
+            WaitFor(Function() Main.MyImage.Image IsNot Nothing AndAlso CType(Main.MyImage.Image, Bitmap).GetPixel(Main.MyImage.Width \ 2, Main.MyImage.Height \ 2).ToArgb = Color.Red.ToArgb, "the new photo in the main window")
+            Run(Sub() Assert.Equal(Color.Red.ToArgb, CType(Own.ProfileImage.Image, Bitmap).GetPixel(30, 30).ToArgb))
+            ' Opened again, the profile has the photo from the web service.
+            Run(Sub() Own.Close())
+            Raise(Main, "MyImage_Click", Main.MyImage, EventArgs.Empty)
+            Dim Again As Form_Profile = ProfileOf("hong")
+            Run(Sub() Assert.Equal(Color.Red.ToArgb, CType(Again.ProfileImage.Image, Bitmap).GetPixel(30, 30).ToArgb))
+        Finally
+            File.Delete(Red)
+        End Try
     End Sub
 
 #End Region
