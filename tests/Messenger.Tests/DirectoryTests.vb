@@ -610,25 +610,18 @@ Public Class DirectoryTests
             Dim Profile As Form_Profile = ProfileOf("kim")
             Run(Sub() Assert.Equal("김영희 님의 프로필", Profile.Label_Title.Text))
             Run(Sub() Profile.Close())
-            ' A memo from the colleague, shown at once; its profile link.
-            Run(Sub() EnvironmentInfo.MemoReceiveType = 1)
-            Kim.Send("AS20230002" & S2 & "20230001" & S2 & "profile test" & S2 & S2 & "1" & S2 & "0" & S2 & "ALV01")
-            Dim MemoGuid As String = Kim.Expect("AZ").Substring(1)
-            Try
-                WaitFor(Function() OpenForm("Form_MemoReceive") IsNot Nothing, "the memo window")
-                Dim Memo As Form = OpenForm("Form_MemoReceive")
-                Raise(Memo, "LinkLabel4_LinkClicked", Memo, Nothing)
-                Dim FromMemo As Form_Profile = ProfileOf("kim")
-                Run(Sub() Assert.Equal("김영희 님의 프로필", FromMemo.Label_Title.Text))
-                Run(Sub() Memo.Close())
-            Finally
-                ' Logged out first: a second log-in as hong would force this one out.
-                SessionTests.MainWindow()
-                Using Hong As New Peer(Server.Port, "hong", "hong1234")
-                    Hong.Send("AX" & MemoGuid)
-                    Hong.Expect("AX")
-                End Using
-            End Try
+            ' A memo window from the colleague, with the sender fields the AS push fills in
+            ' (ResultReceiveMemo); its profile link. (Not shown: its load marks the memo read.)
+            Dim Memo As Form_MemoReceive = Run(Function()
+                                                   Dim Window As New Form_MemoReceive
+                                                   Window.SenderID = "20230002"
+                                                   Window.OfficeCode = "ALV01"
+                                                   Return Window
+                                               End Function)
+            Raise(Memo, "LinkLabel4_LinkClicked", Memo, Nothing)
+            Dim FromMemo As Form_Profile = ProfileOf("kim")
+            Run(Sub() Assert.Equal("김영희 님의 프로필", FromMemo.Label_Title.Text))
+            Run(Sub() Memo.Dispose())
         End Using
     End Sub
 
