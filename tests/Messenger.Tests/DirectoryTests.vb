@@ -404,7 +404,7 @@ Public Class DirectoryTests
         If File.Exists(Opened) Then File.Delete(Opened)
         Dim At As Point = Run(Function() New Point(Links(1).Bounds.X + 5, Links(1).Bounds.Y + 5))
         Raise(Main, "FavoriteTree_MouseDoubleClick", Main.FavoriteTree, New MouseEventArgs(MouseButtons.Left, 2, At.X, At.Y, 0))
-        Assert.Equal({"http://127.0.0.1:38080/groupware/"}, Browsed())
+        Assert.Equal({"http://127.0.0.1:" & Server.HttpPort & "/groupware/"}, Browsed())
         ' The group node opens nothing.
         At = Run(Function() New Point(Main.FavoriteTree.Nodes(0).Bounds.X + 5, Main.FavoriteTree.Nodes(0).Bounds.Y + 5))
         Raise(Main, "FavoriteTree_MouseDoubleClick", Main.FavoriteTree, New MouseEventArgs(MouseButtons.Left, 2, At.X, At.Y, 0))

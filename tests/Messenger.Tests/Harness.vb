@@ -44,7 +44,7 @@ Public Module UI
     Public Sub WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal What As String = "condition", Optional ByVal Seconds As Integer = 20)
         Dim Limit As Date = Now.AddSeconds(Seconds)
         While Not Run(Condition)
-            If Now > Limit Then Throw New TimeoutException("timed out waiting for " & What)
+            If Now > Limit Then Throw New TimeoutException("timed out waiting for " & What & "; open: " & Run(Function() String.Join(", ", Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).Select(Function(f) f.Name & " " & f.Text))))
             Thread.Sleep(50)
         End While
     End Sub

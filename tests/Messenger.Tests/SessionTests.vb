@@ -25,6 +25,8 @@ Public Class SessionTests
         If Run(Function() MyInfo.LoginFlag) Then
             Raise(Main, "MainMenu_로그아웃_Click", Main.MainMenu_로그아웃, EventArgs.Empty)
             WaitFor(Function() Main.LoginPanel.Visible, "logout")
+            ' The closed socket's last receive ends (on its own thread) before a new login starts.
+            Threading.Thread.Sleep(500)
         End If
         Return Main
     End Function

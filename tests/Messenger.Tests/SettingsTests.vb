@@ -27,7 +27,11 @@ Public Class SettingsTests
             Environment.SetEnvironmentVariable("PATH", Browser & ":" & Environment.GetEnvironmentVariable("PATH"))
         End If
         Environment.SetEnvironmentVariable("XDG_OPEN_LOG", Opened)
-        Saved = Run(Function() EnvironmentInfo)
+        ' The settings as the shown main window read them at its start.
+        Saved = Run(Function()
+                        WebReference.My.MyProject.Forms.Form_Main.Show()
+                        Return EnvironmentInfo
+                    End Function)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
