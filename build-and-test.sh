@@ -13,8 +13,8 @@ xunit="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/
 status=0
 : > test.log
 run() {
-    HOME="$(mktemp -d)" xvfb-run -a -s "-screen 0 1280x1024x24" mono "$xunit" "$@" -noshadow -appdomains denied > run.log 2>&1 || status=1
-    cat run.log | tee -a test.log
+    HOME="$(mktemp -d)" timeout 900 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$xunit" "$@" -noshadow -appdomains denied > run.log 2>&1 || status=1
+    grep -v '^ALSA' run.log | tee -a test.log
     grep -qE 'Total: +[0-9]+, Errors' run.log || { echo "no results from: $*" | tee -a test.log; status=1; }
 }
 run tests/Updater.Tests/bin/Debug/Updater.Tests.exe tests/Installer.Tests/bin/Debug/Installer.Tests.exe
