@@ -87,6 +87,8 @@ Public Class SettingsTests
 
     Private Shared Sub Closed(ByVal Name As String)
         WaitFor(Function() OpenForm(Name) Is Nothing, Name & " to close")
+        ' one more step, so that a modal window's loop (Mono ends it after its next message) is left
+        Run(Function() Name)
     End Sub
 
     ''' <summary>The message box's text once one shows; the box is closed.</summary>
@@ -173,9 +175,9 @@ Public Class SettingsTests
                     .DialogAlarmCheck.Checked = False
                     .DialogApproCheck.Checked = True
                     .AlarmWindowHideFlagCheck.Checked = False
-                    .AlarmWindowHideSecond.Text = "7"
+                    .AlarmWindowHideSecond.Text = "8"
                     .WaitFlagCheck.Checked = False
-                    .WaitFlagMinute.Text = "15"
+                    .WaitFlagMinute.Text = "30"
                     .AlarmWaveEffect.Checked = False
                     .DialogEndProcessCombo.SelectedIndex = 2
                 End With
@@ -195,9 +197,9 @@ Public Class SettingsTests
                 Assert.False(EnvironmentInfo.DialogAlarm)
                 Assert.True(EnvironmentInfo.ApproAlarm)
                 Assert.False(EnvironmentInfo.AlarmWindowHideFlag)
-                Assert.Equal(7, EnvironmentInfo.AlarmWindowHideSecond)
+                Assert.Equal(8, EnvironmentInfo.AlarmWindowHideSecond)
                 Assert.False(EnvironmentInfo.WaitFlag)
-                Assert.Equal(15, EnvironmentInfo.WaitFlagMinute)
+                Assert.Equal(30, EnvironmentInfo.WaitFlagMinute)
                 Assert.False(EnvironmentInfo.AlarmWaveEffect)
                 Assert.Equal(2, EnvironmentInfo.DialogEndProcess)
                 Assert.True(Directory.Exists(Folder), "the receive folder is made")
@@ -217,7 +219,7 @@ Public Class SettingsTests
         Run(Sub()
                 Window.UserViewTypeCombo.SelectedIndex = 1
                 Window.DoubleClickProcessCombo.SelectedIndex = 1
-                Window.MemoReceiveHideSecond.Text = "20"
+                Window.MemoReceiveHideSecond.Text = "30"
                 Window.DialogEndProcessCombo.SelectedIndex = 1
             End Sub)
         Click(Window, "Ok_Button1_Click")
@@ -227,13 +229,13 @@ Public Class SettingsTests
                 ReadEnvironmentInfo()
                 Assert.Equal(1, EnvironmentInfo.UserViewType)
                 Assert.Equal(1, EnvironmentInfo.DoubleClickProcess)
-                Assert.Equal(20, EnvironmentInfo.MemoReceiveHideSecond)
+                Assert.Equal(30, EnvironmentInfo.MemoReceiveHideSecond)
                 Assert.Equal(1, EnvironmentInfo.DialogEndProcess)
             End Sub)
         Window = F9(Main)
         Run(Sub()
                 Assert.Equal(1, Window.UserViewTypeCombo.SelectedIndex)
-                Assert.Equal("20", Window.MemoReceiveHideSecond.Text)
+                Assert.Equal("30", Window.MemoReceiveHideSecond.Text)
                 Window.UserViewTypeCombo.SelectedIndex = Saved.UserViewType
                 Window.DoubleClickProcessCombo.SelectedIndex = Saved.DoubleClickProcess
                 Window.MemoReceiveHideSecond.Text = CStr(Saved.MemoReceiveHideSecond)
