@@ -13,8 +13,10 @@ xunit="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/
 status=0
 : > test.log
 run() {
-    HOME="$(mktemp -d)" timeout 900 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$xunit" "$@" -noshadow -appdomains denied > run.log 2>&1 || status=1
+    local code=0
+    HOME="$(mktemp -d)" timeout 900 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$xunit" "$@" -noshadow -appdomains denied > run.log 2>&1 || code=$?
     grep -v '^ALSA' run.log | tee -a test.log
+    [ "$code" = 0 ] || { echo "exit code $code from: $*" | tee -a test.log; status=1; }
     grep -qE 'Total: +[0-9]+, Errors' run.log || { echo "no results from: $*" | tee -a test.log; status=1; }
 }
 run tests/Updater.Tests/bin/Debug/Updater.Tests.exe tests/Installer.Tests/bin/Debug/Installer.Tests.exe

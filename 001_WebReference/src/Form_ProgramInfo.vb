@@ -1,13 +1,15 @@
 ''' <summary>
 ''' Closes on Enter, Escape or a click anywhere except the notice text box, which is not in the
 ''' click handler list; loading applies the always-on-top preference and writes the version into
-''' Label4, and closing calls ReduceMemory before disposing.
+''' Label4, and closing calls ReduceMemory before disposing a modeless one.
 ''' </summary>
 Public Class Form_ProgramInfo
 
     Private Sub ProgramInfo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ReduceMemory()
-        Me.Dispose()
+        ' A modal one is left to ShowDialog: under Mono its loop can go on after the form is disposed
+        ' while it closes.
+        If Not Me.Modal Then Me.Dispose()
     End Sub
 
     Private Sub ProgramInfo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

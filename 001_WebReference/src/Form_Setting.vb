@@ -2,7 +2,9 @@ Public Class Form_Setting
 
     Private Sub EnvironmentSetting_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Call ReduceMemory()
-        Me.Dispose()
+        ' A modal one is left to ShowDialog: under Mono its loop can go on after the form is disposed
+        ' while it closes.
+        If Not Me.Modal Then Me.Dispose()
     End Sub
 
     Private Sub EnvironmentSetting_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -402,8 +402,9 @@ Public Class ChatTests
             Assert.Equal(1, Run(Function() Dialog.DialogType))
 
             KimPeer.Send("BE" & Guid & S2 & Members)
-            WaitFor(Function() Dialog.RichTextBox.Text.Contains("[대리] 김영희 님이 대화방을 나갔습니다."), "kim leaving")
-            Assert.True(Shows(Dialog, "현재 2 명이 대화에 참여중 입니다."))
+            ' the count is written after the leaving line
+            WaitFor(Function() Dialog.RichTextBox.Text.Contains("현재 2 명이 대화에 참여중 입니다."), "kim leaving")
+            Assert.True(Shows(Dialog, "[대리] 김영희 님이 대화방을 나갔습니다."))
             Assert.True(Run(Function() Dialog.TextBox.Visible))
 
             LeePeer.Send("BE" & Guid & S2 & Members)

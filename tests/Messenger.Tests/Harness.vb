@@ -12,20 +12,31 @@ Imports Xunit
 ''' </summary>
 Public Module UI
     Private Marshal As Control
+    Private Loop_ As Thread
 
     Private Sub Start()
         Dim Ready As New ManualResetEvent(False)
-        Dim Loop_ As New Thread(Sub()
-                                    Marshal = New Control
-                                    Marshal.CreateControl()
-                                    Dim Handle As IntPtr = Marshal.Handle
-                                    Ready.Set()
-                                    Application.Run()
-                                End Sub)
+        Loop_ = New Thread(Sub()
+                                Marshal = New Control
+                                Marshal.CreateControl()
+                                Dim Handle As IntPtr = Marshal.Handle
+                                Ready.Set()
+                                Application.Run()
+                            End Sub)
         Loop_.IsBackground = True
         Loop_.SetApartmentState(ApartmentState.STA)
         Loop_.Start()
         Ready.WaitOne()
+    End Sub
+
+    ''' <summary>
+    ''' Ends the UI thread before the test process ends. Otherwise Mono aborts it at exit, the
+    ''' program's unhandled-exception window opens on it, and the process never ends.
+    ''' </summary>
+    Public Sub [Stop]()
+        If Marshal Is Nothing Then Return
+        Marshal.BeginInvoke(New MethodInvoker(AddressOf Application.ExitThread))
+        Loop_.Join(10000)
     End Sub
 
     Public Function Run(Of T)(ByVal Work As Func(Of T)) As T
@@ -114,6 +125,7 @@ Public Class ServerFixture
         Run(Sub() If WebReference.MyInfo.LoginFlag Then WebReference.My.MyProject.Forms.Form_Main.Socket.Close())
         If Not Server.HasExited Then Server.Kill()
         Server.WaitForExit()
+        UI.Stop()
     End Sub
 End Class
 
