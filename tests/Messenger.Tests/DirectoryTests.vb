@@ -108,17 +108,6 @@ Public Class DirectoryTests
         WaitFor(Function() OpenForm("Form_QuestionBox") Is Nothing, "the question box to close")
     End Sub
 
-    ''' <summary>The message box's text once one shows; the box is closed.</summary>
-    Private Shared Function MessageText() As String
-        WaitFor(Function() OpenForm("Form_MessageBox") IsNot Nothing, "the message box")
-        Dim Box As Form_MessageBox = CType(OpenForm("Form_MessageBox"), Form_MessageBox)
-        Return Run(Function()
-                       Dim Text As String = Box.Description_Label1.Text & " " & Box.Description_Label2.Text
-                       Box.Close()
-                       Return Text
-                   End Function)
-    End Function
-
     ''' <summary>Calls a handler after the current step, for those that show a modal window.</summary>
     Private Shared Sub Later(ByVal Target As Control, ByVal Name As String, ParamArray Args() As Object)
         Run(Sub() Target.BeginInvoke(New Action(Sub() Target.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(Target, Args))))

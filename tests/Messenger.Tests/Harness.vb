@@ -69,6 +69,17 @@ Public Module UI
     Public Function OpenForm(ByVal Name As String) As Form
         Return Run(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = Name AndAlso f.Visible))
     End Function
+
+    ''' <summary>The program's message box's two lines once one shows; the box is closed.</summary>
+    Public Function MessageText() As String
+        WaitFor(Function() OpenForm("Form_MessageBox") IsNot Nothing, "the message box")
+        Dim Box As WebReference.Form_MessageBox = CType(OpenForm("Form_MessageBox"), WebReference.Form_MessageBox)
+        Return Run(Function()
+                       Dim Text As String = Box.Description_Label1.Text & " " & Box.Description_Label2.Text
+                       Box.Close()
+                       Return Text
+                   End Function)
+    End Function
 End Module
 
 ''' <summary>

@@ -47,16 +47,6 @@ Public Class SessionTests
         Run(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Target, {EventArgs.Empty}))
     End Sub
 
-    ''' <summary>Waits for the program's message box, closes it and returns its two lines.</summary>
-    Private Shared Function MessageBoxText() As String
-        WaitFor(Function() OpenForm("Form_MessageBox") IsNot Nothing, "the message box")
-        Return Run(Function()
-                       Dim Box As Form_MessageBox = CType(OpenForm("Form_MessageBox"), Form_MessageBox)
-                       Box.Close()
-                       Return Box.Description_Label1.Text & " " & Box.Description_Label2.Text
-                   End Function)
-    End Function
-
     Private Shared Function FreePort() As Integer
         Dim Probe As New TcpListener(IPAddress.Loopback, 0)
         Probe.Start()
@@ -186,7 +176,7 @@ Public Class SessionTests
         Dim Main As Form_Main = LogIn("hong", "hong1234")
         WaitFor(Function() Not Main.LoginPanel.Visible, "the main window")
         Using Elsewhere As New Peer(Server.Port, "hong", "hong1234")
-            Assert.Contains("강제 로그 아웃 되었습니다.", MessageBoxText())
+            Assert.Contains("강제 로그 아웃 되었습니다.", MessageText())
             Run(Sub() Assert.True(Main.LoginPanel.Visible))
         End Using
     End Sub
@@ -201,10 +191,10 @@ Public Class SessionTests
             Dim Main As Form_Main = LogIn("hong", "hong1234")
             WaitFor(Function() Not Main.LoginPanel.Visible, "the main window")
             Other.Kill()
-            Assert.Contains("서버와 연결이 끊겼습니다.", MessageBoxText())
+            Assert.Contains("서버와 연결이 끊겼습니다.", MessageText())
             Run(Sub() Assert.True(Main.LoginPanel.Visible))
             LogIn("hong", "hong1234")
-            Assert.Contains("서버에 접속할 수 없습니다.", MessageBoxText())
+            Assert.Contains("서버에 접속할 수 없습니다.", MessageText())
         Finally
             If Not Other.HasExited Then Other.Kill()
             Run(Sub() MessengerServerPortNo = Server.Port)

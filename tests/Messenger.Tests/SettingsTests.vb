@@ -90,17 +90,6 @@ Public Class SettingsTests
         WaitFor(Function() Window.IsDisposed OrElse Not (Window.Visible OrElse Window.Modal), Window.Name & " to close")
     End Sub
 
-    ''' <summary>The message box's text once one shows; the box is closed.</summary>
-    Private Shared Function MessageText() As String
-        WaitFor(Function() OpenForm("Form_MessageBox") IsNot Nothing, "the message box")
-        Dim Box As Form_MessageBox = CType(OpenForm("Form_MessageBox"), Form_MessageBox)
-        Return Run(Function()
-                       Dim Text As String = Box.Description_Label1.Text & " " & Box.Description_Label2.Text
-                       Box.Close()
-                       Return Text
-                   End Function)
-    End Function
-
     ''' <summary>The addresses the browser stand-in was given since the last call.</summary>
     Private Shared Function Browsed(Optional ByVal Count As Integer = 1) As String()
         Dim Limit As Date = Now.AddSeconds(20)
