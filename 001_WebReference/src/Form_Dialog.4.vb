@@ -484,7 +484,8 @@ Partial Public Class Form_Dialog
     End Sub
 
     Private Sub SendButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendButton.Click
-        InternalDisplayMessage(TextBox.Text, MessageType.Text)
+        ' Lines go out split by LF alone, as Windows' box gives them (Mono's keeps Shift+Enter's CR LF).
+        InternalDisplayMessage(Replace(TextBox.Text, vbCrLf, vbLf), MessageType.Text)
     End Sub
 
     Private Sub MessengerDialog_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
@@ -581,7 +582,8 @@ Partial Public Class Form_Dialog
             If (e.Alt Or e.Shift) Then
                 TextBox.AppendText(vbCrLf)
             Else
-                InternalDisplayMessage(TextBox.Text, MessageType.Text)
+                ' Lines go out split by LF alone, as in SendButton_Click.
+                InternalDisplayMessage(Replace(TextBox.Text, vbCrLf, vbLf), MessageType.Text)
                 CurrentType = MessageType.Text
             End If
         End If
@@ -589,7 +591,7 @@ Partial Public Class Form_Dialog
 
     Private Sub TextBox_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles TextBox.LinkClicked
         Try
-            System.Diagnostics.Process.Start(e.LinkText)
+            ShellOpen(e.LinkText)
         Catch
         End Try
     End Sub

@@ -166,12 +166,12 @@ Partial Public Class Form_Dialog
             End Try
         ElseIf LinkType = "E" Then
             Try
-                Process.Start(FileOpenInfoList(Mid(LinkTextList(1), 2)).FileName)
+                ShellOpen(FileOpenInfoList(Mid(LinkTextList(1), 2)).FileName)
             Catch
             End Try
         ElseIf LinkType = "F" Then
             Try
-                Process.Start(Mid(LinkTextList(1), 2))
+                ShellOpen(Mid(LinkTextList(1), 2))
             Catch
             End Try
         ElseIf LinkType = "G" Then

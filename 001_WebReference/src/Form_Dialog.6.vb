@@ -470,7 +470,7 @@ Partial Public Class Form_Dialog
             If Not Directory.Exists(EnvironmentInfo.FileReceivePath) Then
                 Directory.CreateDirectory(EnvironmentInfo.FileReceivePath)
             End If
-            Process.Start(EnvironmentInfo.FileReceivePath)
+            ShellOpen(EnvironmentInfo.FileReceivePath)
 
         Catch EE As System.Exception
 

@@ -454,7 +454,7 @@ Partial Public Class Form_Main
             ' The receive folder is created if missing so the shell has something to open. Any
             ' failure, such as an invalid path, is swallowed and the click does nothing.
             If Not System.IO.Directory.Exists(EnvironmentInfo.FileReceivePath) Then System.IO.Directory.CreateDirectory(EnvironmentInfo.FileReceivePath)
-            System.Diagnostics.Process.Start(EnvironmentInfo.FileReceivePath)
+            ShellOpen(EnvironmentInfo.FileReceivePath)
         Catch
         End Try
     End Sub

@@ -693,7 +693,7 @@ Partial Public Class Form_MemoBox
 
             Dim target As Uri = GetLinkUri(e.LinkText)
             If target IsNot Nothing Then
-                Process.Start(target.AbsoluteUri)
+                ShellOpen(target.AbsoluteUri)
             End If
         Catch
 

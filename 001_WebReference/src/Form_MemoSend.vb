@@ -274,7 +274,7 @@ Public Class Form_MemoSend
     ''' </summary>
     Private Sub RichTextBox_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles RichTextBox.LinkClicked
         Try
-            Process.Start(e.LinkText)
+            ShellOpen(e.LinkText)
         Catch
 
         End Try

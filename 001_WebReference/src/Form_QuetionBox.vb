@@ -23,6 +23,22 @@ Public Class Form_QuetionBox
         LinkLabel_Cancel.Parent = Close_Button
         LinkLabel_Cancel.Location = New Point((Close_Button.Width - LinkLabel_Cancel.Width) \ 2, (Close_Button.Height - LinkLabel_Cancel.Height) \ 2)
 
+        ' A line of the question longer than its label wraps: the label grows to its wrapped text,
+        ' and what lies below it (the other line, the buttons, the window) moves down as much.
+        Dim Grow As Integer = 0
+        For Each Line As Label In {Description_Label1, Description_Label2}
+            Line.Top += Grow
+            Dim Needed As Integer = TextRenderer.MeasureText(Line.Text, Line.Font, New Size(Line.Width, 0), TextFormatFlags.WordBreak).Height
+            If Needed > Line.Height Then
+                Grow += Needed - Line.Height
+                Line.Height = Needed
+            End If
+        Next
+        Ok_Button.Top += Grow
+        Close_Button.Top += Grow
+        Panel_OutLine.Height += Grow
+        Me.Height += Grow
+
         Result = False
 
     End Sub

@@ -567,6 +567,8 @@ Module Module_Main
         Try
             System.Diagnostics.Process.Start(Target)
         Catch ex As System.ComponentModel.Win32Exception When Environment.OSVersion.Platform = PlatformID.Unix
+            ' A file or folder goes with "/" between its parts (the program joins them with "\").
+            If IO.File.Exists(Target) OrElse IO.Directory.Exists(Target) Then Target = Target.Replace("\", "/")
             System.Diagnostics.Process.Start("xdg-open", """" & Target & """")
         End Try
     End Sub

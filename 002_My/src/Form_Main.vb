@@ -975,7 +975,7 @@ Public Class Form_Main
     ''' </summary>
     Private Sub linkButton_Click(sender As Object, e As EventArgs) Handles linkButton.Click
 
-        Process.Start("http://www.microsoft.com/en-us/download/details.aspx?id=3324")
+        ShellOpen("http://www.microsoft.com/en-us/download/details.aspx?id=3324")
         Me.Close()
 
     End Sub

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' 설치 관리자가 쓰는 모듈입니다. 설치/제거 상태, 임시 폴더 이름, 창 이동(ControlDrag),
-''' 화면을 그리면서 기다리기(Delay), 바로가기 만들기(CreateShortCut)를 담습니다.
+''' 화면을 그리면서 기다리기(Delay), 바로가기 만들기(CreateShortCut), 주소 열기(ShellOpen)를 담습니다.
 ''' </summary>
 Module Module_Process
 
@@ -63,6 +63,18 @@ Module Module_Process
         ShortCut.IconLocation = IconPath
         ShortCut.Arguments = Arguments
         ShortCut.Save()
+    End Sub
+
+    ''' <summary>
+    ''' 주소를 데스크톱이 정한 프로그램으로 엽니다(Windows의 Process.Start와 같습니다). Mono의
+    ''' Process.Start는 데스크톱의 여는 프로그램을 찾지 못하므로, 그때는 xdg-open에 넘깁니다.
+    ''' </summary>
+    Public Sub ShellOpen(ByVal Target As String)
+        Try
+            System.Diagnostics.Process.Start(Target)
+        Catch ex As System.ComponentModel.Win32Exception When Environment.OSVersion.Platform = PlatformID.Unix
+            System.Diagnostics.Process.Start("xdg-open", """" & Target & """")
+        End Try
     End Sub
 
 End Module

@@ -61,6 +61,10 @@ Public Module Driver
                 File.Copy(GetType(Driver).Assembly.Location, Path.Combine(Folder, "Alvivio Messenger", "Alvivio Messenger.exe"), True)
                 Write(Report, Main)
                 Handler(Main, "installComplated_Click", EventArgs.Empty)
+            Case "link"
+                Write(Report, Main)
+                Handler(Main, "linkButton_Click", EventArgs.Empty)
+                Environment.Exit(0)
             Case "close"
                 After(3000, Sub()
                                 Write(Report, Main)

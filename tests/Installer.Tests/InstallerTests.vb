@@ -34,7 +34,7 @@ Public Class InstallerTests
         Info.EnvironmentVariables("MONO_REGISTRY_PATH") = Path.Combine(Home, "registry")
         Info.EnvironmentVariables("MONO_IOMAP") = "all"
         Info.EnvironmentVariables("SystemRoot") = If(SystemRoot, Windows)
-        Info.EnvironmentVariables("PATH") = Windows & ":" & Info.EnvironmentVariables("PATH")
+        Info.EnvironmentVariables("PATH") = Windows & ":" & Path.Combine(Windows, "..", "browser") & ":" & Info.EnvironmentVariables("PATH")
         Info.EnvironmentVariables("INSTALLER_TEST_SEED") = Seed
         File.Delete(Report)
         Using Child As Process = Process.Start(Info)
@@ -132,10 +132,17 @@ Public Class InstallerTests
     End Sub
 
     <Fact>
-    Public Sub Without_dotNET_4_the_install_button_is_hidden_and_the_download_link_shown()
-        Dim R As Dictionary(Of String, String) = Run("show", "", SystemRoot:=Home)
+    Public Sub Without_dotNET_4_the_install_button_is_hidden_and_the_download_link_opens_the_page()
+        Dim R As Dictionary(Of String, String) = Run("link", "", SystemRoot:=Home)
         Assert.Equal("False", R("PictureBox_Install.Visible"))
         Assert.Equal("True", R("linkButton.Visible"))
+        ' The link opens the download page with the browser stand-in, which writes it to ~/xdg-open.log.
+        Dim Opened As String = Path.Combine(Home, "xdg-open.log")
+        Dim Limit As Date = Now.AddSeconds(20)
+        Do Until File.Exists(Opened) OrElse Now > Limit
+            Threading.Thread.Sleep(100)
+        Loop
+        Assert.Equal({"http://www.microsoft.com/en-us/download/details.aspx?id=3324"}, File.ReadAllLines(Opened))
     End Sub
 
     <Fact>

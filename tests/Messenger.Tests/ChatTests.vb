@@ -215,6 +215,19 @@ Public Class ChatTests
     End Sub
 
     <Fact>
+    Public Sub Shift_Enter_breaks_the_line_on_both_sides()
+        Using KimPeer As New Peer(Server.Port, "kim", "kim1234")
+            Dim Dialog As Form_Dialog = DoubleClick(LogInHong("kim"), "kim")
+            Run(Sub() Dialog.TextBox.Text = "line A")
+            Raise(Dialog, "TextBox_KeyDown", Dialog.TextBox, New KeyEventArgs(Keys.Enter Or Keys.Shift))
+            Run(Sub() Dialog.TextBox.AppendText("line B"))
+            Raise(Dialog, "TextBox_KeyDown", Dialog.TextBox, New KeyEventArgs(Keys.Enter))
+            Assert.Equal("line A" & vbLf & "line B", Split(KimPeer.Expect("AQ"), S2)(4))
+            Run(Sub() Assert.Equal({"· line A", "· line B"}, Dialog.RichTextBox.Lines.Where(Function(l) l.Contains("line ")).ToArray()))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub A_colleague_s_line_opens_a_minimized_window_with_a_popup_and_is_answered()
         Using KimPeer As New Peer(Server.Port, "kim", "kim1234")
             LogInHong("kim")
@@ -511,17 +524,23 @@ Public Class ChatTests
     <Fact>
     Public Sub A_link_in_a_line_is_clicked_open()
         Using KimPeer As New Peer(Server.Port, "kim", "kim1234")
-            LogInHong("kim")
+            Dim Main As Form_Main = LogInHong("kim")
             Dim Guid As String = NewGuid(Kim)
             Line(KimPeer, Guid, Kim, Kim & S3 & Hong & S3, "자료는 http://127.0.0.1/doc 에 있어요")
             Dim Dialog As Form_Dialog = Window(Function(d) d.DialogGuid = Guid)
             WaitFor(Function() Dialog.RichTextBox.Text.Contains("http://127.0.0.1/doc"), "the line")
 
-            Dim Clicked As String = Nothing
-            Run(Sub() AddHandler Dialog.RichTextBox.LinkClicked, Sub(s, e) Clicked = e.LinkText)
+            If File.Exists(Opened) Then File.Delete(Opened)
             ClickLink(Dialog, "http://127.0.0.1/doc")
-            ' Form_Dialog.RichTextBox_LinkClicked opens what follows the "F" (the browser's job).
-            Assert.Equal("http://127.0.0.1/doc" & ChrW(1) & "Fhttp://127.0.0.1/doc", Clicked)
+            Assert.Equal({"http://127.0.0.1/doc"}, Browsed())
+            ' A link in the input box, and 받은 파일 폴더 열기 of the chat's and the main window's menus.
+            Raise(Dialog, "TextBox_LinkClicked", Dialog.TextBox, New LinkClickedEventArgs("http://127.0.0.1/typed"))
+            Assert.Equal({"http://127.0.0.1/typed"}, Browsed())
+            Dim Folder As String = Run(Function() EnvironmentInfo.FileReceivePath).Replace("\", "/")
+            Raise(Dialog, "MainMenu_받은파일폴더열기_Click", Dialog, EventArgs.Empty)
+            Assert.Equal({Folder}, Browsed())
+            Raise(Main, "MainMenu_받은파일폴더열기_Click", Main, EventArgs.Empty)
+            Assert.Equal({Folder}, Browsed())
         End Using
     End Sub
 
@@ -608,6 +627,9 @@ Public Class ChatTests
             WaitFor(Function() Dialog.RichTextBox.Text.Contains("파일 다운로드를 완료 했습니다."), "the download")
             Assert.Equal(Bytes, File.ReadAllBytes(Target))
             Assert.True(Shows(Dialog, "(열기)"))
+            If File.Exists(Opened) Then File.Delete(Opened)
+            ClickLink(Dialog, "(열기)")
+            Assert.Equal({Target.Replace("\", "/")}, Browsed())
             Assert.Empty(Run(Function() Dialog.Controls.OfType(Of Control_Progress).Where(Function(p) p.Visible).ToArray()))
 
             ' The same name again goes beside it, with the time in its name.

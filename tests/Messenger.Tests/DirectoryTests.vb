@@ -15,16 +15,9 @@ Public Class DirectoryTests
     Private Shared ReadOnly S2 As String = ChrW(2)
     Private ReadOnly Server As ServerFixture
     Private ReadOnly Saved As EnvironmentInfoType
-    Private Shared ReadOnly Opened As String = Path.Combine(Path.GetTempPath(), "i6-xdg-open-" & Process.GetCurrentProcess.Id & ".log")
 
     Public Sub New(ByVal Server As ServerFixture)
         Me.Server = Server
-        ' The browser stand-in first on the PATH; it writes each address it is given to Opened.
-        Dim Browser As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(DirectoryTests).Assembly.Location), "..", "..", "..", "..", "stubs", "browser"))
-        If Not Environment.GetEnvironmentVariable("PATH").StartsWith(Browser) Then
-            Environment.SetEnvironmentVariable("PATH", Browser & ":" & Environment.GetEnvironmentVariable("PATH"))
-        End If
-        Environment.SetEnvironmentVariable("XDG_OPEN_LOG", Opened)
         ' The settings as the main window's load reads them, put back after each test.
         SessionTests.MainWindow()
         Saved = Run(Function() EnvironmentInfo)
@@ -112,20 +105,6 @@ Public Class DirectoryTests
     Private Shared Sub Later(ByVal Target As Control, ByVal Name As String, ParamArray Args() As Object)
         Run(Sub() Target.BeginInvoke(New Action(Sub() Target.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(Target, Args))))
     End Sub
-
-    ''' <summary>The addresses the browser stand-in was given since the last call.</summary>
-    Private Shared Function Browsed(Optional ByVal Count As Integer = 1) As String()
-        Dim Limit As Date = Now.AddSeconds(20)
-        Do
-            Dim Lines As String() = If(File.Exists(Opened), File.ReadAllLines(Opened), New String() {})
-            If Lines.Length >= Count Then
-                File.Delete(Opened)
-                Return Lines
-            End If
-            If Now > Limit Then Throw New TimeoutException("the browser got " & Lines.Length & " of " & Count & " addresses")
-            Threading.Thread.Sleep(50)
-        Loop
-    End Function
 
     ''' <summary>A colleague's next AE push about that LoginID: its state digit.</summary>
     Private Shared Function StateSeen(ByVal Colleague As Peer, ByVal LoginID As String) As String

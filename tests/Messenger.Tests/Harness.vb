@@ -70,6 +70,23 @@ Public Module UI
         Return Run(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = Name AndAlso f.Visible))
     End Function
 
+    ''' <summary>The file the browser stand-in (stubs/browser, first on the PATH) writes each address it opens to.</summary>
+    Public ReadOnly Opened As String = Path.Combine(Path.GetTempPath(), "xdg-open-" & Process.GetCurrentProcess.Id & ".log")
+
+    ''' <summary>The addresses the browser stand-in was given since the last call.</summary>
+    Public Function Browsed(Optional ByVal Count As Integer = 1) As String()
+        Dim Limit As Date = Now.AddSeconds(20)
+        Do
+            Dim Lines As String() = If(File.Exists(Opened), File.ReadAllLines(Opened), New String() {})
+            If Lines.Length >= Count Then
+                File.Delete(Opened)
+                Return Lines
+            End If
+            If Now > Limit Then Throw New TimeoutException("the browser got " & Lines.Length & " of " & Count & " addresses")
+            Thread.Sleep(50)
+        Loop
+    End Function
+
     ''' <summary>The program's message box's two lines once one shows; the box is closed.</summary>
     Public Function MessageText() As String
         WaitFor(Function() OpenForm("Form_MessageBox") IsNot Nothing, "the message box")
@@ -112,6 +129,10 @@ Public Class ServerFixture
             If Server.HasExited OrElse Now > Limit Then Throw New InvalidOperationException("server stand-in did not start: " & Log())
             Thread.Sleep(100)
         End While
+        ' The browser stand-in first on the PATH, writing to Opened.
+        Dim Browser As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(ServerFixture).Assembly.Location), "..", "..", "..", "..", "stubs", "browser"))
+        Environment.SetEnvironmentVariable("PATH", Browser & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Environment.SetEnvironmentVariable("XDG_OPEN_LOG", Opened)
         WebReference.My.MySettings.Default("FirstEIP_Messenger_WebReference_MessengerWebService") = "http://127.0.0.1:" & HttpPort & "/MessengerWebService.asmx"
         WebReference.WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerServerIP", "127.0.0.1")
         WebReference.WriteRegKey("Software\Alvivio\ElveLia Messenger", "MessengerServerPortNo", Port)

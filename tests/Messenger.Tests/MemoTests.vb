@@ -191,6 +191,9 @@ Public Class MemoTests
             Dim Chat As Form_Dialog = Run(Function() UserDialogList.Values.First(Function(d) d.DestinationID = Kim))
             Dim Memo As Form_MemoSend = Opens(Chat, "MainMenu_쪽지보내기_Click", Chat, EventArgs.Empty)
             Assert.Equal({Kim}, Recipients(Memo))
+            If IO.File.Exists(Opened) Then IO.File.Delete(Opened)
+            Raise(Memo, "RichTextBox_LinkClicked", Memo.RichTextBox, New LinkClickedEventArgs("http://127.0.0.1/memo"))
+            Assert.Equal({"http://127.0.0.1/memo"}, Browsed())
             Send(Memo, "대화창에서 보낸 쪽지")
             Assert.Equal("대화창에서 보낸 쪽지", Delivered(KimPeer)(2))
 
@@ -310,6 +313,10 @@ Public Class MemoTests
                     Assert.Equal("확인", Item.Text)
                 End Sub)
             WaitFor(Function() Server.Log().Contains("hong C>S AW" & Guid), "the read mark")
+            ' A link in the shown memo opens in the browser, a bare address as http.
+            If IO.File.Exists(Opened) Then IO.File.Delete(Opened)
+            Raise(Box, "RichTextBox_LinkClicked", Box.RichTextBox, New LinkClickedEventArgs("127.0.0.1/memo"))
+            Assert.Equal({"http://127.0.0.1/memo"}, Browsed())
 
             Search(Box, 0, "김영희")
             Assert.True(Has(Box, "목록 김영희") AndAlso Not Has(Box, "목록 이철수"))

@@ -17,16 +17,9 @@ Public Class SettingsTests
 
     Private ReadOnly Server As ServerFixture
     Private ReadOnly Saved As EnvironmentInfoType
-    Private Shared ReadOnly Opened As String = Path.Combine(Path.GetTempPath(), "i9-xdg-open-" & Process.GetCurrentProcess.Id & ".log")
 
     Public Sub New(ByVal Server As ServerFixture)
         Me.Server = Server
-        ' The browser stand-in first on the PATH; it writes each address it is given to Opened.
-        Dim Browser As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(SettingsTests).Assembly.Location), "..", "..", "..", "..", "stubs", "browser"))
-        If Not Environment.GetEnvironmentVariable("PATH").StartsWith(Browser) Then
-            Environment.SetEnvironmentVariable("PATH", Browser & ":" & Environment.GetEnvironmentVariable("PATH"))
-        End If
-        Environment.SetEnvironmentVariable("XDG_OPEN_LOG", Opened)
         ' The settings as the shown main window read them at its start.
         Saved = Run(Function()
                         WebReference.My.MyProject.Forms.Form_Main.Show()
@@ -85,24 +78,20 @@ Public Class SettingsTests
             End Sub)
     End Sub
 
+    ''' <summary>Each line of the question fits its label as the label wraps it, above the buttons.</summary>
+    Private Shared Sub ShowsWholeQuestion(ByVal Box As Form_QuetionBox)
+        Run(Sub()
+                For Each Line As Label In {Box.Description_Label1, Box.Description_Label2}
+                    Assert.True(TextRenderer.MeasureText(Line.Text, Line.Font, New Size(Line.Width, 0), TextFormatFlags.WordBreak).Height <= Line.Height, Line.Text & " is cut")
+                Next
+                Assert.True(Box.Description_Label1.Bottom <= Box.Description_Label2.Top AndAlso Box.Description_Label2.Bottom <= Box.Ok_Button.Top AndAlso Box.Ok_Button.Bottom <= Box.Panel_OutLine.Height)
+            End Sub)
+    End Sub
+
     ''' <summary>Waits until the window has closed and, for a modal one, its ShowDialog has returned.</summary>
     Private Shared Sub Closed(ByVal Window As Form)
         WaitFor(Function() Window.IsDisposed OrElse Not (Window.Visible OrElse Window.Modal), Window.Name & " to close")
     End Sub
-
-    ''' <summary>The addresses the browser stand-in was given since the last call.</summary>
-    Private Shared Function Browsed(Optional ByVal Count As Integer = 1) As String()
-        Dim Limit As Date = Now.AddSeconds(20)
-        Do
-            Dim Lines As String() = If(File.Exists(Opened), File.ReadAllLines(Opened), New String() {})
-            If Lines.Length >= Count Then
-                File.Delete(Opened)
-                Return Lines
-            End If
-            If Now > Limit Then Throw New TimeoutException("the browser got " & Lines.Length & " of " & Count & " addresses")
-            Threading.Thread.Sleep(50)
-        Loop
-    End Function
 
     Private Shared Function Node(ByVal Key As String) As TreeNode
         Return Run(Function() CompanyTreeNodeList(Key))
@@ -498,10 +487,21 @@ Public Class SettingsTests
             WaitFor(Function() OpenForm("Form_QuestionBox") IsNot Nothing, "the question")
             Dim Box As Form_QuetionBox = CType(OpenForm("Form_QuestionBox"), Form_QuetionBox)
             Run(Sub() Assert.Contains("메신저를 로그아웃합니다.", Box.Description_Label1.Text))
+            ShowsWholeQuestion(Box)
             Click(Box, "Close_Button_Click")
             Closed(Box)
             Run(Sub() Assert.True(MyInfo.LoginFlag, "아니요 keeps the messenger running"))
         Next
+        ' A sixth server error asks too, with a long second line after its "\n".
+        Run(Sub() Main.ErrorCount = 5)
+        Later(Main, "CheckErrorCount")
+        WaitFor(Function() OpenForm("Form_QuestionBox") IsNot Nothing, "the question")
+        Dim Unstable As Form_QuetionBox = CType(OpenForm("Form_QuestionBox"), Form_QuetionBox)
+        Run(Sub() Assert.Equal("서버 상태가 불안정 합니다. ", Unstable.Description_Label1.Text))
+        ShowsWholeQuestion(Unstable)
+        Click(Unstable, "Close_Button_Click")
+        Closed(Unstable)
+        Run(Sub() Main.ErrorCount = 0)
     End Sub
 
     <Fact>
