@@ -560,8 +560,8 @@ Module Module_Main
 
     ''' <summary>
     ''' Opens an address with the program the desktop gives it, as Process.Start does on Windows.
-    ''' Mono's Process.Start only looks for a program of that name on the PATH and never reaches
-    ''' the desktop's opener, so there the address is handed to xdg-open.
+    ''' Mono's Process.Start looks for the desktop's opener at fixed places only, not on the PATH,
+    ''' so there the address is handed to xdg-open.
     ''' </summary>
     Public Sub ShellOpen(ByVal Target As String)
         Try
