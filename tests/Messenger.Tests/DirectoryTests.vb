@@ -101,11 +101,6 @@ Public Class DirectoryTests
         WaitFor(Function() OpenForm("Form_QuestionBox") Is Nothing, "the question box to close")
     End Sub
 
-    ''' <summary>Calls a handler after the current step, for those that show a modal window.</summary>
-    Private Shared Sub Later(ByVal Target As Control, ByVal Name As String, ParamArray Args() As Object)
-        Run(Sub() Target.BeginInvoke(New Action(Sub() Target.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(Target, Args))))
-    End Sub
-
     ''' <summary>A colleague's next AE push about that LoginID: its state digit.</summary>
     Private Shared Function StateSeen(ByVal Colleague As Peer, ByVal LoginID As String) As String
         Do

@@ -65,6 +65,11 @@ Public Module UI
         Return Run(Function() Target.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(Target, Args))
     End Function
 
+    ''' <summary>Calls a handler after the current step, for those that show a modal window.</summary>
+    Public Sub Later(ByVal Target As Control, ByVal Name As String, ParamArray Args() As Object)
+        Run(Sub() Target.BeginInvoke(New Action(Sub() Target.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(Target, Args))))
+    End Sub
+
     ''' <summary>The open form of that name (a message box, a chat, …), or Nothing.</summary>
     Public Function OpenForm(ByVal Name As String) As Form
         Return Run(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = Name AndAlso f.Visible))

@@ -47,11 +47,6 @@ Public Class SettingsTests
         Run(Sub() Target.BeginInvoke(Work))
     End Sub
 
-    ''' <summary>Calls a handler after the current step, for those that show a modal window.</summary>
-    Private Shared Sub Later(ByVal Target As Control, ByVal Name As String, ParamArray Args() As Object)
-        Post(Target, Sub() Target.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(Target, Args))
-    End Sub
-
     ''' <summary>Raises a control's event as the user's mouse or key does (OnClick, OnMouseUp, OnKeyDown …).</summary>
     Private Shared Sub Fire(ByVal Target As Control, ByVal OnEvent As String, Optional ByVal Args As EventArgs = Nothing)
         Run(Sub() GetType(Control).GetMethod(OnEvent, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Target, {If(Args, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))}))
