@@ -202,6 +202,10 @@ Public Class Class_Socket
 
         Catch ex As Exception
 
+            If SocketCloseFlag = False Then
+                RaiseEvent SocketClose(2)
+            End If
+
         End Try
 
     End Sub
@@ -225,7 +229,11 @@ Public Class Class_Socket
                             Data = CStr(ProcessQueue.Dequeue)
                         End SyncLock
 
-                        RaiseEvent SocketDataArrival(Data)
+                        Try
+                            RaiseEvent SocketDataArrival(Data)
+                        Catch HandlerEx As Exception
+                            MessageBox.Show("DataReceiveThread[" & HandlerEx.ToString & "]")
+                        End Try
 
                     Loop
 
