@@ -27,9 +27,10 @@ Public Class Control_Progress
             ' Width is InPercent taken directly as pixels, not scaled to the control's width: 50
             ' fills 50 of the default 98 pixels.
             .FillRectangle(SolidBrush1, 0, 0, InPercent, 18)
-            .DrawString(InFilePosition, New Font("굴림", 9), Brushes.Black, 1, 2)
+            Dim Font1 As New Font("굴림", 9)
+            .DrawString(InFilePosition, Font1, Brushes.Black, 1, 2)
             SolidBrush1.Dispose()
-            .Dispose()
+            Font1.Dispose()
         End With
     End Sub
 End Class
