@@ -153,6 +153,7 @@ Partial Public Class Form_Dialog
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             ' The effect is always reset to None after a drop, whatever branch ran or failed.
             e.Effect = DragDropEffects.None
