@@ -458,6 +458,7 @@ Partial Public Class Form_Dialog
             SendFileList = Split(Message, Chr(3))
 
             For P1 = 0 To UBound(SendFileList) - 1
+                FileSendCheck = False
                 SendFile = SendFileList(P1)
                 ' The size is read up front so that the overflow notice can still show it when no
                 ' slot is free.
