@@ -10,9 +10,10 @@ Partial Public Class Form_Dialog
     Inherits System.Windows.Forms.Form
 
     Private Sub DetectUrlProcess(ByVal Message As String, ByVal MessageFont As Font, ByVal MessageColor As Color)
-        If InStr(1, LCase(Message), "http:") > 0 Or InStr(1, LCase(Message), "www.") > 0 Or InStr(1, LCase(Message), "ftp:") > 0 Or InStr(1, LCase(Message), "mailto:") > 0 Then
+        If InStr(1, LCase(Message), "http:") > 0 Or InStr(1, LCase(Message), "https:") > 0 Or InStr(1, LCase(Message), "www.") > 0 Or InStr(1, LCase(Message), "ftp:") > 0 Or InStr(1, LCase(Message), "mailto:") > 0 Then
+            RichTextBox.AppendText("· ")
             Do
-                If (InStr(1, LCase(Message), "http:")) > 0 Then
+                If (InStr(1, LCase(Message), "http:")) > 0 Or (InStr(1, LCase(Message), "https:")) > 0 Then
                     Try
                         Dim StartPos As Integer
                         Dim EndPos As Integer
@@ -20,6 +21,9 @@ Partial Public Class Form_Dialog
 
 
                         StartPos = InStr(1, LCase(Message), "http:")
+                        If StartPos = 0 OrElse (InStr(1, LCase(Message), "https:") > 0 AndAlso InStr(1, LCase(Message), "https:") < StartPos) Then
+                            StartPos = InStr(1, LCase(Message), "https:")
+                        End If
                         EndPos = InStr(StartPos, Message, " ")
                         If EndPos = 0 Then
                             EndPos = InStr(StartPos, Message, vbLf)
@@ -140,7 +144,7 @@ Partial Public Class Form_Dialog
                     Catch
                     End Try
                 Else
-                    RichTextBox.AppendText("· " & Message & vbCrLf)
+                    RichTextBox.AppendText(Message & vbCrLf)
                     Exit Do
                 End If
             Loop
@@ -153,9 +157,18 @@ Partial Public Class Form_Dialog
 
     Private Sub InputImage(ByVal DestiImage As Image)
         Try
-            Dim PrevClipboard As String = Nothing
-            If Clipboard.ContainsText Then
-                PrevClipboard = Clipboard.GetText
+            Dim PrevClipboard As New DataObject
+            Dim CurrentClipboard As IDataObject = Clipboard.GetDataObject()
+            If CurrentClipboard IsNot Nothing Then
+                For Each ClipFormat As String In CurrentClipboard.GetFormats(False)
+                    Try
+                        Dim ClipData As Object = CurrentClipboard.GetData(ClipFormat)
+                        If ClipData IsNot Nothing Then
+                            PrevClipboard.SetData(ClipFormat, ClipData)
+                        End If
+                    Catch
+                    End Try
+                Next
             End If
 
             Clipboard.Clear()
@@ -163,8 +176,8 @@ Partial Public Class Form_Dialog
             SendMessage(RichTextBox.Handle, 770, 0, 0)
             Clipboard.Clear()
 
-            If PrevClipboard IsNot Nothing Then
-                Clipboard.SetText(PrevClipboard)
+            If PrevClipboard.GetFormats().Length > 0 Then
+                Clipboard.SetDataObject(PrevClipboard, True)
             End If
         Catch
         End Try
@@ -426,8 +439,10 @@ Partial Public Class Form_Dialog
         If sender.tag <> "" Then
             Dim ReceiverInfo() As String
             ReceiverInfo = Split(sender.tag, vbETX)
-            BufferPointer = "AT" & ReceiverInfo(1) & ChrW(2) & ReceiverInfo(2)
-            Form_Main.Socket.SendData(BufferPointer)
+            If UBound(ReceiverInfo) >= 2 Then
+                BufferPointer = "AT" & ReceiverInfo(1) & ChrW(2) & ReceiverInfo(2)
+                Form_Main.Socket.SendData(BufferPointer)
+            End If
         Else
 
             UserListMenu.Items.Clear()
