@@ -383,6 +383,8 @@ Partial Public Class Form_Dialog
         g.Dispose()
         img.Dispose()
         imgBarG.Dispose()
+        pBlack.Dispose()
+        pWhite.Dispose()
 
         Me.Opacity = Value
     End Sub
