@@ -71,7 +71,7 @@ Public Class Form_Exception
             End If
 
             '//-----------------[오류 내용 저장]-----------------//
-            Dim FileStream As New System.IO.FileStream(FilePath & "\Exception\exc." & Format(Now, "yyyyMMddHHmmss") & ".Txt", System.IO.FileMode.Create, System.IO.FileAccess.ReadWrite)
+            Using FileStream As New System.IO.FileStream(FilePath & "\Exception\exc." & Format(Now, "yyyyMMddHHmmss") & ".Txt", System.IO.FileMode.Create, System.IO.FileAccess.ReadWrite)
             ' The name is "exc." plus a 14-digit stamp from year to second. FileMode.Create
             ' overwrites a file written within the same second.
             Dim BinaryWriter As System.IO.BinaryWriter = New System.IO.BinaryWriter(FileStream)
@@ -82,6 +82,7 @@ Public Class Form_Exception
             BinaryWriter.Write(System.Text.Encoding.Default.GetBytes(ExceptionMessage))
 
             FileStream.Close()
+            End Using
         Catch
         End Try
 
