@@ -189,7 +189,7 @@ Partial Public Class Form_Main
         Next
 
         If Strings.Length > 5 Then
-            If Strings(5) Is Nothing Then
+            If String.IsNullOrEmpty(Strings(5)) Then
                 If MemberUserCount > 1 Then
                     Strings(5) = "1"
                 Else
