@@ -19,7 +19,7 @@ Partial Public Class Form_Main
                 End If
             Next
         Catch ex As Exception
-
+            ShowMessageBox(Me, "메디통 메신저", "파일 전송 처리 중 오류가 발생 했습니다.", ex.ToString(), True)
         End Try
     End Sub
 
