@@ -518,9 +518,9 @@ Partial Public Class Form_Main
                                 End If
                             Next
                         Else
-                            ' Without additional recipients, the office code is read from index 8,
-                            ' the same field as ReceiverID.
-                            memotemp.OfficeCode = strRecvData(8)
+                            ' Without additional recipients, the office code is read from index 10,
+                            ' directly after the receiver name.
+                            memotemp.OfficeCode = strRecvData(10)
                         End If
 
                         If (memotemp.ReadCheck = 0) Then

@@ -582,8 +582,7 @@ Public Class MessengerServer
     ''' <summary>
     ''' BB row (Form_Main.13.vb:476-603): guid, all recipient ids joined by ␃ (split again on
     ''' double-click), time, body, first recipient's read flag, first recipient's name, SenderChk,
-    ''' n, first recipient's id and name, n blocks of the other recipients, OfficeCode at 10+4n
-    ''' (with n = 0 the client reads it from field 8, the id).
+    ''' n, first recipient's id and name, n blocks of the other recipients, OfficeCode at 10+4n.
     ''' </summary>
     Private Function SentRow(ByVal Item As Memo) As String
         Dim First As MemoRecipient = Item.Recipients(0)
