@@ -764,9 +764,9 @@ Partial Public Class Form_Main
 
                     End If
                 Next
-                ' The batch is confirmed and sent only when more than one user qualifies. The
-                ' prompt shows the first user's name and DestinationCnt - 1 as the count of the
-                ' others.
+                ' The batch is confirmed and sent only when at least one user qualifies. With more
+                ' than one, the prompt shows the first user's name and DestinationCnt - 1 as the
+                ' count of the others.
                 If DestinationCnt > 1 Then
                     If ShowQuestionBox("사내 톡", ViewData & " 님 외에 " & DestinationCnt - 1 & " 명을\n친구 목록에서 삭제하시겠습니까?", False) Then
                         For Each Message As String In Split(sb.ToString, ChrW(127))
@@ -774,6 +774,10 @@ Partial Public Class Form_Main
                                 Socket.SendData(Message)
                             End If
                         Next
+                    End If
+                ElseIf DestinationCnt = 1 Then
+                    If ShowQuestionBox("사내 톡", ViewData & "\n님을 친구 목록에서 삭제하시겠습니까?", False) Then
+                        Socket.SendData(Split(sb.ToString, ChrW(127))(0))
                     End If
                 End If
             End If
