@@ -58,11 +58,11 @@ Partial Public Class Form_Main
                 End If
             Next
 
-            ' The prompt and the sends only happen when at least two eligible users were
+            ' The prompt and the sends only happen when at least one eligible user was
             ' collected. For example, three users plus the user's own node gives i = 3 and a
             ' prompt naming the first user plus 2 others.
-            If i > 1 Then
-                If ShowQuestionBox("누리 메신저", strKeep & " 님 외에 " & i - 1 & " 명을\n" & groupInfo.LoginName & " 그룹에 추가하시겠습니까?", False) = True Then
+            If i > 0 Then
+                If ShowQuestionBox("누리 메신저", strKeep & If(i > 1, " 님 외에 " & (i - 1) & " 명을\n", " 님을\n") & groupInfo.LoginName & " 그룹에 추가하시겠습니까?", False) = True Then
                     ' The batch always ends in Del, so Split yields a trailing empty element. The
                     ' <> "" test skips it, and each member goes out as its own SendData call.
                     Dim Data() As String = Split(Send_Code.ToString, ChrW(127))
