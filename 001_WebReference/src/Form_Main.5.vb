@@ -278,7 +278,7 @@ Partial Public Class Form_Main
                                 .ImageIndex = Node_UserInfo.LoginState + 2
                                 .SelectedImageIndex = Node_UserInfo.LoginState + 2
                                 .ForeColor = Color.FromArgb(112, 112, 112)
-                                .NodeFont = New Font("굴림", 9)
+                                .NodeFont = UserNodeFont
                             End With
 
                             If EnvironmentInfo.ToolTipViewType_UserPart Or EnvironmentInfo.ToolTipViewType_UserID Or EnvironmentInfo.ToolTipViewType_UserName Or EnvironmentInfo.ToolTipViewType_UserTel Or EnvironmentInfo.ToolTipViewType_UserHP Then

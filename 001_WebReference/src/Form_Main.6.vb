@@ -3,6 +3,9 @@ Partial Public Class Form_Main
 
 #Region "소켓 수신 이벤트 처리"
 
+    ' One regular 9pt font shared by every user node in the company and personal trees.
+    Private Shared ReadOnly UserNodeFont As New Drawing.Font("굴림", 9)
+
     ''' <summary>
     ''' 서버로부터 받은 개인 사원 결과를 처리 한다.(ARLU 패킷 수신 결과 처리)
     ''' </summary>
@@ -166,7 +169,7 @@ Partial Public Class Form_Main
                                 ' Grey regular 9pt text sets users apart from the blue bold group
                                 ' headers.
                                 .ForeColor = Color.FromArgb(112, 112, 112)
-                                .NodeFont = New Drawing.Font("굴림", 9)
+                                .NodeFont = UserNodeFont
                             End With
 
                             With MyTreeNode
