@@ -177,9 +177,9 @@ Partial Public Class Form_MemoBox
             '- 쪽지 받은 메모 리스트의 Item이 선택되었을때
             '-------------------------------------
             If DisplayType = 1 Then
-                ' The handler reads SelectedItems(0), the first selected row, not e.Item. With
-                ' several rows selected, every event shows and marks that same first row.
-                Dim ListViewItem As ListViewItem = Me.ListView.SelectedItems(0)
+                ' The handler reads e.Item, the row whose selection just changed, so each newly
+                ' selected row is shown and marked in turn.
+                Dim ListViewItem As ListViewItem = e.Item
                 MemoInfo = CType(ListViewItem.Tag, MemoInfoType)
 
                 Me.LabelSender.Text = "받은사람"
@@ -244,7 +244,7 @@ Partial Public Class Form_MemoBox
             '- 쪽지 보낸 메모 리스트의 Item이 선택되었을때
             '-------------------------------------
             If DisplayType = 2 Then
-                Dim ListViewItem As ListViewItem = Me.ListView.SelectedItems(0)
+                Dim ListViewItem As ListViewItem = e.Item
                 MemoInfo = CType(ListViewItem.Tag, MemoInfoType)
 
                 ' For sent memos the captions become recipient and sent date. A single-recipient
@@ -277,7 +277,7 @@ Partial Public Class Form_MemoBox
             If DisplayType = 5 Then
                 ' The archive branch repeats the received branch's display and graying but never
                 ' sends a read message or changes ReadCheck.
-                Dim ListViewItem As ListViewItem = Me.ListView.SelectedItems(0)
+                Dim ListViewItem As ListViewItem = e.Item
                 MemoInfo = CType(ListViewItem.Tag, MemoInfoType)
 
                 Me.LabelSender.Text = "받은사람"
@@ -313,8 +313,7 @@ Partial Public Class Form_MemoBox
 
     Private Sub ListView_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListView.KeyDown
         ' With Ctrl held, every row is selected in turn. Each assignment raises
-        ' ItemSelectionChanged, which always works on SelectedItems(0), so at most the first row
-        ' is marked read.
+        ' ItemSelectionChanged for that row, so each received row is marked read.
         If e.KeyCode = Keys.A Then
             If e.Control = True Then
                 '- Ctrl + A가 입력되면 전체선택

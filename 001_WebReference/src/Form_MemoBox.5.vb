@@ -608,9 +608,8 @@ Partial Public Class Form_MemoBox
                 LabelSender.Text = "대화상대"
                 LabelReceiveTime.Text = "날짜"
 
-                ' Reads SelectedItems rather than e.Item, so with several rows selected the first
-                ' selected row is shown.
-                CurrentListViewItem = UserListView.SelectedItems.Item(0)
+                ' Reads e.Item, so the row just selected is shown, also with several rows selected.
+                CurrentListViewItem = e.Item
 
                 ' Indexes follow the layout written by FileLoad: 0 is the file base name, 1 the
                 ' member names, 2 the date.
