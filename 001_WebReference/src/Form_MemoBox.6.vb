@@ -144,8 +144,8 @@ Partial Public Class Form_MemoBox
                     ' Tag (read as MemoInfoType), then Chr(2); a note with GuID X produces "BO" &
                     ' X & Chr(2).
                     For Each Item In ListView.SelectedItems
-                        ' An exception from the cast or the send skips only that item, and the
-                        ' loop goes on with the rest of the selection.
+                        ' An exception from the cast or the send is shown and skips only that
+                        ' item, and the loop goes on with the rest of the selection.
                         Try
                             If Item IsNot Nothing Then
                                 Info = CType(Item.Tag, MemoInfoType)
@@ -156,6 +156,7 @@ Partial Public Class Form_MemoBox
                                 System.Windows.Forms.Application.DoEvents()
                             End If
                         Catch ex As Exception
+                            MessageBox.Show("쪽지를 보관하지 못했습니다." & vbCrLf & ex.Message, "메디통 메신저", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                     Next
                 End If
