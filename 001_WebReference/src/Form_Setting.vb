@@ -271,8 +271,8 @@ Public Class Form_Setting
 
             If IsClose = True Then Me.Close()
 
-        Catch
-
+        Catch ex As Exception
+            Call ShowMessageBox(Me, "메디통 메신저", ex.Message, "", True)
         End Try
     End Sub
 
