@@ -292,10 +292,15 @@ Public Class Form_Main
         Dim strDrive As String
         Dim strRecommendAvailable As Integer
         ' Takes the first two characters as the drive, for example "C:\Program Files" gives "C:".
-        ' This assumes InstallFolder begins with a drive letter and colon.
+        ' When InstallFolder does not begin with a drive letter and colon, the disk check is skipped.
         strDrive = Mid(InstallFolder, 1, 2)
 
-        drive = My.Computer.FileSystem.GetDriveInfo(strDrive)
+        Try
+            drive = My.Computer.FileSystem.GetDriveInfo(strDrive)
+        Catch
+            ProcessDownload()
+            Exit Sub
+        End Try
 
         ' AvailableFreeSpace is in bytes, so this is free MB on that drive. At least 10 MB is
         ' required to go on.
@@ -502,8 +507,7 @@ Public Class Form_Main
 
         Try
 
-            ' This step has no Exit Sub, so after an error is shown here the remaining steps still
-            ' run.
+            ' A failure here rolls back and ends the install like the other steps.
             If vOSBit = "32" Then
                 DllRegisterServer()
             Else
@@ -517,6 +521,7 @@ Public Class Form_Main
         Catch ex As Exception
 
             DisplayError("dll 파일 오류입니다.")
+            Exit Sub
 
         End Try
 
@@ -611,14 +616,16 @@ Public Class Form_Main
 
             ' The uninstall entry is under HKLM and needs administrator rights. Any failure in
             ' this block is swallowed, so the install still reports completion.
-            Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\Alvivio Messenger").SetValue("DisplayIcon", My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Alvivio Messenger\Alvivio Messenger Setup.exe")
-            Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\Alvivio Messenger").SetValue("DisplayName", "Alvivio Messenger")
-            Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\Alvivio Messenger").SetValue("DisplayVersion", "2.0.0.0")
-            Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\Alvivio Messenger").SetValue("Publisher", "Alvivio")
+            Using uninstallKey As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\Alvivio Messenger")
+            uninstallKey.SetValue("DisplayIcon", My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Alvivio Messenger\Alvivio Messenger Setup.exe")
+            uninstallKey.SetValue("DisplayName", "Alvivio Messenger")
+            uninstallKey.SetValue("DisplayVersion", "2.0.0.0")
+            uninstallKey.SetValue("Publisher", "Alvivio")
             ' The path is quoted because it contains spaces. "-uninstall" is the same argument the
             ' uninstall shortcut passes.
-            Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\Alvivio Messenger").SetValue("UninstallString", """" + My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Alvivio Messenger\Alvivio Messenger Setup.exe""" + " -uninstall")
-            Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\Alvivio Messenger").SetValue("URLInfoAbout", "www.http://www.alvivio.com.com")
+            uninstallKey.SetValue("UninstallString", """" + My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Alvivio Messenger\Alvivio Messenger Setup.exe""" + " -uninstall")
+            uninstallKey.SetValue("URLInfoAbout", "www.http://www.alvivio.com.com")
+            End Using
 
             Delay(300)
 
@@ -737,6 +744,14 @@ Public Class Form_Main
         Try
 
             Registry.CurrentUser.DeleteSubKeyTree("Software\Alvivio Messenger")
+
+        Catch
+
+        End Try
+
+        Try
+
+            Registry.CurrentUser.DeleteSubKeyTree("Software\Alvivio\ElveLia Messenger")
 
         Catch
 
