@@ -4,7 +4,7 @@ Namespace My
 
         Private Function RegistryChk(SubKey As String, Value As String) As Boolean
 
-            Dim RegClass As Microsoft.Win32.RegistryKey
+            Dim RegClass As Microsoft.Win32.RegistryKey = Nothing
             Dim RegK As Microsoft.Win32.RegistryKey _
                  = Microsoft.Win32.Registry.LocalMachine
             Dim RegStr As String
@@ -32,6 +32,8 @@ Namespace My
 
 
 
+            Finally
+                If RegClass IsNot Nothing Then RegClass.Close()
             End Try
         End Function
 
