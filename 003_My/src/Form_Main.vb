@@ -55,10 +55,12 @@ Public Class Form_Main
 #Region "파일 다운로드"
 
     Private Function FileDownload(ByVal URL As String, ByVal FileName As String) As Boolean
+        Dim fs As FileStream = Nothing
+        Dim Read As Stream = Nothing
         Try
             Dim i As Integer
             Dim CompleteSize, RecevicenSize As Integer
-            Dim fs As New FileStream(FileName, FileMode.Create)
+            fs = New FileStream(FileName, FileMode.Create)
             Dim temp(4095) As Byte
             DownloaderLabel2.Text = "서버 접속중.." & URL
             Application.DoEvents()
@@ -70,7 +72,7 @@ Public Class Form_Main
             Req.Method = WebRequestMethods.File.DownloadFile
             Dim Res As HttpWebResponse = Req.GetResponse
 
-            Dim Read As Stream = Req.GetResponse.GetResponseStream
+            Read = Req.GetResponse.GetResponseStream
             CompleteSize = Res.ContentLength
             DownloaderLabel2.Text = "파일 다운로드중.."
             Application.DoEvents()
@@ -90,6 +92,8 @@ Public Class Form_Main
             fs.Close()
             Return True
         Catch ex As Exception
+            If Read IsNot Nothing Then Read.Close()
+            If fs IsNot Nothing Then fs.Close()
             DownloaderLabel2.Text = "파일 다운로드 실패"
             Application.DoEvents()
             Return False
