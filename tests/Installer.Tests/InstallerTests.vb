@@ -113,6 +113,7 @@ Public Class InstallerTests
         Assert.False(File.Exists(Path.Combine(R("Desktop"), "Alvivio Messenger.lnk")))
         Assert.Equal("", R("HKLM.DisplayName"))
         Assert.Equal("", R("HKLM.UninstallString"))
+        Assert.Equal("", R("HKCU.InstallFolder"))
     End Sub
 
     <Fact>

@@ -533,6 +533,12 @@ Public Class ChatTests
             If File.Exists(Opened) Then File.Delete(Opened)
             ClickLink(Dialog, "http://127.0.0.1/doc")
             Assert.Equal({"http://127.0.0.1/doc"}, Browsed())
+            ' The bullet opens the line, and a secure address is a link too.
+            Assert.Contains("· 자료는 http://127.0.0.1/doc", Run(Function() Dialog.RichTextBox.Text))
+            Line(KimPeer, Guid, Kim, Kim & S3 & Hong & S3, "보안 주소 https://127.0.0.1/secure")
+            WaitFor(Function() Dialog.RichTextBox.Text.Contains("https://127.0.0.1/secure"), "the secure line")
+            ClickLink(Dialog, "https://127.0.0.1/secure")
+            Assert.Equal({"https://127.0.0.1/secure"}, Browsed())
             ' A link in the input box, and 받은 파일 폴더 열기 of the chat's and the main window's menus.
             Raise(Dialog, "TextBox_LinkClicked", Dialog.TextBox, New LinkClickedEventArgs("http://127.0.0.1/typed"))
             Assert.Equal({"http://127.0.0.1/typed"}, Browsed())

@@ -338,6 +338,23 @@ Public Class DirectoryTests
         AnswerQuestion(True)
         WaitFor(Function() Member(Project, "choi") Is Nothing, "choi removed again")
         Run(Sub() Assert.Equal("프로젝트 (0/1)", Project.Text))
+        ' One friend selected with his group node: he alone is added and removed.
+        Raise(Main, "Picture_Company_Click", Nothing, EventArgs.Empty)
+        Run(Sub()
+                Main.CompanyTree.SelectedNode = CompanyTreeNodeList("Uchoi")
+                Main.CompanyTree.SelectedNodes.Add(CompanyTreeNodeList("Uchoi").Parent)
+                Main.BeginInvoke(New Action(Sub() MainAddTo.PerformClick()))
+            End Sub)
+        AnswerQuestion(True)
+        WaitFor(Function() Member(Project, "choi") IsNot Nothing, "choi added with his department")
+        Raise(Main, "Picture_Private_Click", Nothing, EventArgs.Empty)
+        Run(Sub()
+                Main.PrivateTree.SelectedNode = Member(Project, "choi")
+                Main.PrivateTree.SelectedNodes.Add(Project)
+            End Sub)
+        Later(Main, "MainMenu_친구삭제_Click", Main.MainMenu_친구삭제, EventArgs.Empty)
+        AnswerQuestion(True)
+        WaitFor(Function() Member(Project, "choi") Is Nothing, "choi removed with his group")
     End Sub
 
     <Fact>

@@ -305,7 +305,7 @@ Public Class MemoTests
         Using KimPeer As New Peer(Server.Port, "kim", "kim1234"), LeePeer As New Peer(Server.Port, "lee", "lee1234")
             Dim Main As Form_Main = ChatTests.LogInHong("kim", "lee")
             Dim Guid As String = Write(KimPeer, Kim, "목록 김영희 쪽지")
-            Write(LeePeer, Lee, "목록 이철수 쪽지")
+            Dim LeeGuid As String = Write(LeePeer, Lee, "목록 이철수 쪽지")
             Dim Box As Form_MemoBox = OpenBox(Main)
             Dim Item As ListViewItem = Choose(Box, "목록 김영희 쪽지")
             Run(Sub()
@@ -313,6 +313,9 @@ Public Class MemoTests
                     Assert.Equal("확인", Item.Text)
                 End Sub)
             WaitFor(Function() Server.Log().Contains("hong C>S AW" & Guid), "the read mark")
+            ' Ctrl+A shows and marks the other memo too.
+            Raise(Box, "ListView_KeyDown", Box.ListView, New KeyEventArgs(Keys.Control Or Keys.A))
+            WaitFor(Function() Server.Log().Contains("hong C>S AW" & LeeGuid), "the other read mark")
             ' A link in the shown memo opens in the browser, a bare address as http.
             If IO.File.Exists(Opened) Then IO.File.Delete(Opened)
             Raise(Box, "RichTextBox_LinkClicked", Box.RichTextBox, New LinkClickedEventArgs("127.0.0.1/memo"))
@@ -366,6 +369,11 @@ Public Class MemoTests
 
             ShowBox(Box, "보낸 쪽지함")
             Choose(Box, "지울 보낸 쪽지 둘")
+            ' Its profile is asked for with the memo's office code.
+            Raise(Box, "Icon5_Click", Box.Icon5, EventArgs.Empty)
+            WaitFor(Function() Server.Log().Contains("hong C>S AT" & Kim & "␂ALV01"), "the profile request")
+            WaitFor(Function() OpenForm("Form_UserProfile") IsNot Nothing, "the profile")
+            Run(Sub() OpenForm("Form_UserProfile").Close())
             Row(Box, "지울 보낸 쪽지")
             Dim Sent As Form_MemoSend = Opens(Box, "ListView_MouseDoubleClick", Box.ListView, New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
             Assert.True(Run(Function() Sent.RichTextBox.ReadOnly AndAlso Sent.RichTextBox.Text = "지울 보낸 쪽지 둘"))
