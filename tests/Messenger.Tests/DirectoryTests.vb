@@ -608,7 +608,7 @@ Public Class DirectoryTests
     <Fact>
     Public Sub A_click_on_the_own_photo_changes_it()
         Dim Main As Form_Main = LogInHong()
-        Dim Red As String = Path.Combine(Path.GetTempPath(), "i6-photo-" & Guid.NewGuid.ToString("N") & ".png")
+        Dim Red As String = Path.Combine(Path.GetTempPath(), "own-photo-" & Guid.NewGuid.ToString("N") & ".png")
         Using Photo As New Bitmap(60, 80)
             Using g As Graphics = Graphics.FromImage(Photo)
                 g.Clear(Color.Red)

@@ -129,7 +129,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub Apply_saves_every_tab_and_the_trees_follow_at_once()
         Dim Main As Form_Main = Hong()
-        Dim Folder As String = Path.Combine(Path.GetTempPath(), "i9-received-" & Guid.NewGuid.ToString("N"))
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "received-" & Guid.NewGuid.ToString("N"))
         Dim Window As Form_Setting = F9(Main)
         Run(Sub()
                 With Window
