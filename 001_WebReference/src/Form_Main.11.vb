@@ -56,8 +56,8 @@ Partial Public Class Form_Main
                     Dim UserNode As TreeNode
                     For Each UserNode In CompanyTreeNodeList.Values
                         ' When the changed ID is the user's own, the nickname is trimmed and
-                        ' copied into both the text box and MyInfo. This check sits inside the
-                        ' company loop, so it depends on that loop running at least once.
+                        ' copied into both the text box and MyInfo. This repeats the check before
+                        ' the loop, which also covers an empty company tree.
                         If ArrData(0) = MyInfo.LoginID Then
                             txtMyNicName.Text = Trim(ArrData(1))
                             MyInfo.NickName = Trim(ArrData(1))
