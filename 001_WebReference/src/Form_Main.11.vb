@@ -55,13 +55,6 @@ Partial Public Class Form_Main
                     CompanyTree.BeginUpdate()
                     Dim UserNode As TreeNode
                     For Each UserNode In CompanyTreeNodeList.Values
-                        ' When the changed ID is the user's own, the nickname is trimmed and
-                        ' copied into both the text box and MyInfo. This repeats the check before
-                        ' the loop, which also covers an empty company tree.
-                        If ArrData(0) = MyInfo.LoginID Then
-                            txtMyNicName.Text = Trim(ArrData(1))
-                            MyInfo.NickName = Trim(ArrData(1))
-                        End If
                         UserInfo = UserNode.Tag
                         ' Tree node IDs have a leading "U" that the server ID lacks. For example,
                         ' a node with LoginID "U1234" matches ArrData(0) = "1234".
