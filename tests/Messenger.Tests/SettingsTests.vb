@@ -73,6 +73,16 @@ Public Class SettingsTests
             End Sub)
     End Sub
 
+    ''' <summary>Waits for the question box, checks its text and that it shows whole, and answers 아니요.</summary>
+    Private Shared Sub DeclinesWholeQuestion(ByVal CheckText As Action(Of Form_QuetionBox))
+        WaitFor(Function() OpenForm("Form_QuestionBox") IsNot Nothing, "the question")
+        Dim Box As Form_QuetionBox = CType(OpenForm("Form_QuestionBox"), Form_QuetionBox)
+        Run(Sub() CheckText(Box))
+        ShowsWholeQuestion(Box)
+        Click(Box, "Close_Button_Click")
+        Closed(Box)
+    End Sub
+
     ''' <summary>Each line of the question fits its label as the label wraps it, above the buttons.</summary>
     Private Shared Sub ShowsWholeQuestion(ByVal Box As Form_QuetionBox)
         Run(Sub()
@@ -479,23 +489,13 @@ Public Class SettingsTests
         Dim Main As Form_Main = Hong()
         For Each Handler As String In {"TrayPopupMenu_끝내기_Click", "MainMenu_끝내기_Click", "MiniPopupMenu_끝내기_Click"}
             Later(Main, Handler, Nothing, EventArgs.Empty)
-            WaitFor(Function() OpenForm("Form_QuestionBox") IsNot Nothing, "the question")
-            Dim Box As Form_QuetionBox = CType(OpenForm("Form_QuestionBox"), Form_QuetionBox)
-            Run(Sub() Assert.Contains("메신저를 로그아웃합니다.", Box.Description_Label1.Text))
-            ShowsWholeQuestion(Box)
-            Click(Box, "Close_Button_Click")
-            Closed(Box)
+            DeclinesWholeQuestion(Sub(Box) Assert.Contains("메신저를 로그아웃합니다.", Box.Description_Label1.Text))
             Run(Sub() Assert.True(MyInfo.LoginFlag, "아니요 keeps the messenger running"))
         Next
         ' A sixth server error asks too, with a long second line after its "\n".
         Run(Sub() Main.ErrorCount = 5)
         Later(Main, "CheckErrorCount")
-        WaitFor(Function() OpenForm("Form_QuestionBox") IsNot Nothing, "the question")
-        Dim Unstable As Form_QuetionBox = CType(OpenForm("Form_QuestionBox"), Form_QuetionBox)
-        Run(Sub() Assert.Equal("서버 상태가 불안정 합니다. ", Unstable.Description_Label1.Text))
-        ShowsWholeQuestion(Unstable)
-        Click(Unstable, "Close_Button_Click")
-        Closed(Unstable)
+        DeclinesWholeQuestion(Sub(Box) Assert.Equal("서버 상태가 불안정 합니다. ", Box.Description_Label1.Text))
         Run(Sub() Main.ErrorCount = 0)
     End Sub
 
