@@ -36,9 +36,9 @@ Partial Public Class Form_Main
 
     ''' <summary>
     ''' Every login step runs inside one Try with an empty Catch, so an exception at any step
-    ''' silently skips all later steps. For example, a failed photo download leaves Timer unstarted,
-    ''' the link items uncleared and the dialog folder unmoved. Menu, tray and label updates run
-    ''' first; network and file work run last.
+    ''' silently skips all later steps; the photo has a Try of its own, so a failed download only
+    ''' leaves the picture as it was. Menu, tray and label updates run first; network and file work
+    ''' run last.
     ''' </summary>
     Private Sub LogInProcess()
         MyApproCount = 0
@@ -110,46 +110,50 @@ Partial Public Class Form_Main
             Dim tRootPath As String = ""
             Dim tFullPath As String = ""
 
-            ' Every login makes a web service call for the image root before any download; an
-            ' empty result falls through to the default picture.
-            tRootPath = tValue.GetImageURL
+            Try
+                ' Every login makes a web service call for the image root before any download; an
+                ' empty result falls through to the default picture.
+                tRootPath = tValue.GetImageURL
 
-            ' Both the root and MyInfo.PhotoImage must be non-empty. With root R, EmpSeqNo 15 and
-            ' PhotoImage "a.jpg", the path is R/member/15/a.jpg.
-            If tRootPath <> "" And MyInfo.PhotoImage <> "" Then
+                ' Both the root and MyInfo.PhotoImage must be non-empty. With root R, EmpSeqNo 15 and
+                ' PhotoImage "a.jpg", the path is R/member/15/a.jpg.
+                If tRootPath <> "" And MyInfo.PhotoImage <> "" Then
 
-                tFullPath = tRootPath & "/member/" & MyInfo.EmpSeqNo & "/" & MyInfo.PhotoImage
+                    tFullPath = tRootPath & "/member/" & MyInfo.EmpSeqNo & "/" & MyInfo.PhotoImage
 
-                Dim client As New System.Net.WebClient
-                ' DownloadData blocks the UI thread until the whole file has arrived; the bytes
-                ' are then wrapped in a MemoryStream for Image.FromStream.
-                Dim memStream As IO.MemoryStream = New IO.MemoryStream(client.DownloadData(tFullPath))
-                Dim bm As Image = Image.FromStream(memStream)
-                ' The target bitmap takes the PictureBox size, so every photo is stretched to it
-                ' whatever its aspect ratio.
-                Dim bmp As New Bitmap(MyImage.Width, MyImage.Height)
+                    Dim client As New System.Net.WebClient
+                    ' DownloadData blocks the UI thread until the whole file has arrived; the bytes
+                    ' are then wrapped in a MemoryStream for Image.FromStream.
+                    Dim memStream As IO.MemoryStream = New IO.MemoryStream(client.DownloadData(tFullPath))
+                    Dim bm As Image = Image.FromStream(memStream)
+                    ' The target bitmap takes the PictureBox size, so every photo is stretched to it
+                    ' whatever its aspect ratio.
+                    Dim bmp As New Bitmap(MyImage.Width, MyImage.Height)
 
-                Dim gr As Graphics = Graphics.FromImage(bmp)
+                    Dim gr As Graphics = Graphics.FromImage(bmp)
 
-                gr.Clear(Color.White)
+                    gr.Clear(Color.White)
 
-                gr.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-                ' The whole source is drawn into a rectangle one pixel larger, shifted one pixel
-                ' up and left. For a 50x60 box it spans x from -1 to 50 and y from -1 to 60, so
-                ' the white Clear shows only through transparent parts.
-                gr.DrawImage(bm, New Rectangle(-1, -1, MyImage.Width + 1, MyImage.Height + 1), New Rectangle(0, 0, bm.Width, bm.Height), GraphicsUnit.Pixel)
+                    gr.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+                    ' The whole source is drawn into a rectangle one pixel larger, shifted one pixel
+                    ' up and left. For a 50x60 box it spans x from -1 to 50 and y from -1 to 60, so
+                    ' the white Clear shows only through transparent parts.
+                    gr.DrawImage(bm, New Rectangle(-1, -1, MyImage.Width + 1, MyImage.Height + 1), New Rectangle(0, 0, bm.Width, bm.Height), GraphicsUnit.Pixel)
 
-                MyImage.Image = bmp
+                    MyImage.Image = bmp
 
-                ' Only the Graphics is disposed; bmp stays in use by MyImage.
-                gr.Dispose()
+                    ' Only the Graphics is disposed; bmp stays in use by MyImage.
+                    gr.Dispose()
 
-            Else
+                Else
 
-                MyImage.Visible = True
-                MyImage.Image = Resource_Messenger.메인화면_내사진
+                    MyImage.Visible = True
+                    MyImage.Image = Resource_Messenger.메인화면_내사진
 
-            End If
+                End If
+            Catch ex As Exception
+                ' With no web service or no photo there, the picture stays as it was and the login goes on.
+            End Try
 
             Timer.Start()
 

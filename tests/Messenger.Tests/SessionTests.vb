@@ -186,18 +186,33 @@ Public Class SessionTests
         Dim Log As New Text.StringBuilder
         Dim Port As Integer = FreePort()
         Dim Other As Process = StartServer(Port, Log)
+        Dim WebService As String = Run(Function() WebReference.My.MySettings.Default.FirstEIP_Messenger_WebReference_MessengerWebService)
+        ' The window's first Load reads the port from the registry, so it comes before the change.
+        Dim Main As Form_Main = MainWindow()
         Try
             Run(Sub() MessengerServerPortNo = Port)
-            Dim Main As Form_Main = LogIn("hong", "hong1234")
+            LogIn("hong", "hong1234")
             WaitFor(Function() Not Main.LoginPanel.Visible, "the main window")
             Other.Kill()
             Assert.Contains("서버와 연결이 끊겼습니다.", MessageText())
             Run(Sub() Assert.True(Main.LoginPanel.Visible))
             LogIn("hong", "hong1234")
             Assert.Contains("서버에 접속할 수 없습니다.", MessageText())
+            ' With no web service for the photo, the login still runs its later steps.
+            Run(Sub()
+                    MessengerServerPortNo = Server.Port
+                    WebReference.My.MySettings.Default("FirstEIP_Messenger_WebReference_MessengerWebService") = "http://127.0.0.1:" & FreePort() & "/MessengerWebService.asmx"
+                    EnvironmentInfo.FileDialogPath = ""
+                End Sub)
+            LogIn("hong", "hong1234")
+            WaitFor(Function() Not Main.LoginPanel.Visible, "the main window")
+            Run(Sub() Assert.True(Main.Timer.Enabled AndAlso EnvironmentInfo.FileDialogPath.EndsWith("hong")))
         Finally
             If Not Other.HasExited Then Other.Kill()
-            Run(Sub() MessengerServerPortNo = Server.Port)
+            Run(Sub()
+                    MessengerServerPortNo = Server.Port
+                    WebReference.My.MySettings.Default("FirstEIP_Messenger_WebReference_MessengerWebService") = WebService
+                End Sub)
         End Try
     End Sub
 
