@@ -541,11 +541,11 @@ Public Class SettingsTests
         WaitFor(Function() Main.ApproLabel.Text = "(3)", "the approval count")
         WaitFor(Function() OpenForm("Form_MiniDialogBox") IsNot Nothing, "the approval popup")
         Dim Popup As Form_Popup = CType(OpenForm("Form_MiniDialogBox"), Form_Popup)
-        Run(Sub()
-                Assert.Contains("신규 결재 요청받은 문서가 3건 있습니다.", Popup.PromptLabel.Text)
-                Popup.Close()
-            End Sub)
+        Run(Sub() Assert.Contains("신규 결재 요청받은 문서가 3건 있습니다.", Popup.PromptLabel.Text))
         If File.Exists(Opened) Then File.Delete(Opened)
+        ' A click on the popup opens the groupware it names.
+        Raise(Popup, "Form_Popup_Click", Popup, EventArgs.Empty)
+        Assert.Equal("http://www.groupware.example", Browsed()(0))
         Click(Main, "Picture_appro_Click")
         Dim Address As String = Browsed()(0)
         Const Login As String = "https://www.groupware.example/member/login/m_login.asp?key="
